@@ -115,6 +115,35 @@ namespace WinWordControl
                 wd = new ApplicationClass();           
         }
 
+        /// <summary>
+        /// Starts Word, opens t_filename as the document and places Word's window inside this
+        /// control.
+        /// </summary>
+        public void LoadDocument(string t_filename)
+        {
+            if (wd == null)
+            {
+                PreActivate();
+                wd.DocumentBeforeClose += new ApplicationEvents4_DocumentBeforeCloseEventHandler(OnClose);
+                wd.DocumentOpen += new ApplicationEvents4_DocumentOpenEventHandler(OnOpenDoc);
+                wd.ApplicationEvents4_Event_NewDocument += new ApplicationEvents4_NewDocumentEventHandler(OnNewDoc);
+                wd.ApplicationEvents4_Event_Quit += new ApplicationEvents4_QuitEventHandler(OnQuit);
+            }
+            filename = t_filename;
+            object fileName = filename;
+            deactivateevents = true;
+            document = wd.Documents.Open(ref fileName);
+            deactivateevents = false;
+
+            if (wordWnd == 0)
+                wordWnd = FindWindow("Opusapp", null);
+            if (wordWnd != 0)
+            {
+                SetParent(wordWnd, this.Handle.ToInt32());
+                OnResize(this, EventArgs.Empty);
+            }
+        }
+
         public void CloseControl()
         {
             try
