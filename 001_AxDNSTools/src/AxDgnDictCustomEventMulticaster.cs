@@ -151,4 +151,77 @@ namespace AxDNSTools {
       this.visibleNumChars = visibleNumChars;
     }
   }
+  public class _DDgnDictCustomEvents_HotKeyHappenedEvent
+  {
+    public DNSTools.DgnHotKeyHappenedConstants hotKey;
+    public bool handled;
+
+    public _DDgnDictCustomEvents_HotKeyHappenedEvent(DNSTools.DgnHotKeyHappenedConstants hotKey, bool handled)
+    {
+      this.hotKey = hotKey;
+      this.handled = handled;
+    }
+  }
+
+  public class _DDgnDictCustomEvents_DoCorrectionEvent
+  {
+    public bool handledCorrection;
+    public DNSTools.DgnDictationCorrectionReasonConstants reason;
+
+    public _DDgnDictCustomEvents_DoCorrectionEvent(bool handledCorrection, DNSTools.DgnDictationCorrectionReasonConstants reason)
+    {
+      this.handledCorrection = handledCorrection;
+      this.reason = reason;
+    }
+  }
+
+  public class _DDgnDictCustomEvents_CorrectionStateChangedEvent
+  {
+    public int flags;
+
+    public _DDgnDictCustomEvents_CorrectionStateChangedEvent(int flags)
+    {
+      this.flags = flags;
+    }
+  }
+
+  public class _DDgnDictCustomEvents_PlaybackNoSpeechEvent
+  {
+    public int start;
+    public int numChars;
+
+    public _DDgnDictCustomEvents_PlaybackNoSpeechEvent(int start, int numChars)
+    {
+      this.start = start;
+      this.numChars = numChars;
+    }
+  }
+
+  public class _DDgnDictCustomEvents_PlaybackNowPlayingEvent
+  {
+    public DNSTools.DgnNowPlayingInfos playInfos;
+
+    public _DDgnDictCustomEvents_PlaybackNowPlayingEvent(DNSTools.DgnNowPlayingInfos playInfos)
+    {
+      this.playInfos = playInfos;
+    }
+  }
+
+  public class _DDgnDictCustomEvents_MakeChangesEvent
+  {
+    public int start;
+    public int numChars;
+    public string text;
+    public int selStart;
+    public int selNumChars;
+
+    public _DDgnDictCustomEvents_MakeChangesEvent(int start, int numChars, string text, int selStart, int selNumChars)
+    {
+      this.start = start;
+      this.numChars = numChars;
+      this.text = text;
+      this.selStart = selStart;
+      this.selNumChars = selNumChars;
+    }
+  }
 }

@@ -129,4 +129,18 @@ namespace AxDNSTools {
   public delegate void _DDgnDictEditEvents_CorrectionStateChangedEventHandler (object sender, _DDgnDictEditEvents_CorrectionStateChangedEvent e);
   public delegate void _DDgnDictEditEvents_PlaybackNoSpeechEventHandler (object sender, _DDgnDictEditEvents_PlaybackNoSpeechEvent e);
   public delegate void _DDgnDictEditEvents_PlaybackNowPlayingEventHandler (object sender, _DDgnDictEditEvents_PlaybackNowPlayingEvent e);
+
+  // ====================================================================
+  // Event args (nothing here raises these events)
+  // ====================================================================
+  public class _DDgnVCmdEvents_ActionCompleteEvent { }
+  public class _DDgnVCmdEvents_CommandOtherEvent { }
+  public class _DDgnVCmdEvents_CommandRecognizeEvent { }
+  public class _DDgnMicBtnEvents_MicStateEvent { }
+  public class _DDgnMicBtnEvents_VUMeterEvent { }
+  public class _DDgnDictEditEvents_HotKeyHappenedEvent { }
+  public class _DDgnDictEditEvents_DoCorrectionEvent { }
+  public class _DDgnDictEditEvents_CorrectionStateChangedEvent { }
+  public class _DDgnDictEditEvents_PlaybackNoSpeechEvent { }
+  public class _DDgnDictEditEvents_PlaybackNowPlayingEvent { }
 }
