@@ -12,10 +12,10 @@ Public MustInherit Class AbstractCppReaderAdapter
     ''' Column layouts are filled once at type initialisation and shared by all instances. They are
     ''' only read after that.
     ''' </summary>
-    Private Shared eventIndexes As IList(Of String)
-    Private Shared revisionIndexes As IList(Of String)
+    Friend Shared eventIndexes As IList(Of String)
+    Friend Shared revisionIndexes As IList(Of String)
     Private Shared headerIndexes As IList(Of String)
-    Private Shared fragmentIndexes As IList(Of String)
+    Friend Shared fragmentIndexes As IList(Of String)
     Private Shared Name As String = "Name"
     Private Shared ParameterInfo As String = "ParameterInfo"
     Private Shared RealName As String = "RealName"

@@ -515,6 +515,57 @@ Public Class ChartForm
 
     End Sub
 
+    ''' <summary>
+    ''' Lays the chart out on the panel: the margins scaled by the stretch factors, the plot from
+    ''' origin (bottom left) to infinity (top right), and the revision bar under the x axis down to
+    ''' revisionBarLeftBottomPoint. The keys minKey..maxKey span the x axis and the TotalCharCount
+    ''' value at maxKey the y axis, each with labelledValues labels. Then it draws the chart and a
+    ''' line at the current event.
+    ''' </summary>
+    Private Sub pnlChart_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        If Not paintGraph Then
+            Return
+        End If
+        Dim g As Graphics = e.Graphics
+        Dim linePen As New Pen(lineColor)
+        Dim textBrush As Brush = New SolidBrush(lineColor)
+        Dim topValue As Long = values(EnumStatistics.TotalCharCount)(keys.IndexOf(maxKey))
+
+        origin = New Point(Math.Ceiling(marginLeft * stretchX), Math.Ceiling(pnlChart.ClientSize.Height - marginBottom * stretchY - revisionBarHeight))
+        infinity = New Point(Math.Ceiling(pnlChart.ClientSize.Width - marginRight * stretchX), Math.Ceiling(marginTop * stretchY))
+        revisionBarLeftBottomPoint = New Point(origin.X, origin.Y + revisionBarHeight)
+        unitX = (infinity.X - origin.X) / Math.Max(maxKey - minKey, 1)
+        unitY = (origin.Y - infinity.Y) / Math.Max(topValue, 1)
+        labelDiffX = Math.Max((maxKey - minKey) \ labelledValues, 1)
+        labelDiffY = Math.Max(topValue \ labelledValues, 1)
+
+        maxPauseSize = 1
+        For i As Integer = 0 To keys.Count - 1
+            If keys(i) >= minKey AndAlso keys(i) <= maxKey Then
+                maxPauseSize = Math.Max(maxPauseSize, values(EnumStatistics.PauseSize)(i))
+            End If
+        Next
+        maxDotSize = Math.Ceiling(labelDiffY * unitY / 2)
+
+        FillChart(g)
+        axisXLength = DrawAxis(g, linePen, origin, New Point(infinity.X, origin.Y))
+        axisYLength = DrawAxis(g, linePen, origin, New Point(origin.X, infinity.Y))
+        If showKeys Then
+            DrawKeys(g)
+        End If
+        DrawRevisionBar(g, linePen)
+        DrawXLabels(g, linePen, textBrush)
+        DrawYLabels(g, linePen, textBrush)
+        DrawChart(g)
+
+        Dim currentX As Integer = Math.Ceiling(unitX * (currentEventKey - minKey) + origin.X)
+        Dim currentPen As New Pen(draggableLineColor, 2)
+        g.DrawLine(currentPen, currentX, infinity.Y, currentX, revisionBarLeftBottomPoint.Y)
+        currentPen.Dispose()
+        textBrush.Dispose()
+        linePen.Dispose()
+    End Sub
+
     Private Sub Graph_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         ' Stays false for the whole drag until the panel's Resize sets it back.
         paintGraph = False

@@ -3,8 +3,14 @@ Imports System.IO
 
 Public Class ReaderFactory
 
-    Public Overloads Function CreateReader(ByVal loggingFileName As String, ByVal LoggerVersion As String) As Interfaces.Listeners.IReader
+    Public Overloads Function CreateReader(ByVal loggingFileName As String, ByVal LoggerVersion As String) As IReader
         Dim doc As XmlDocument = New XmlDocument
+
+        ' "none" means the version is not given: it is read from the log's session element.
+        If LoggerVersion.Equals("none") Then
+            doc.Load(loggingFileName)
+            LoggerVersion = GetAttributeText(doc.SelectSingleNode(My.Resources.Session), My.Resources.LoggerVersion)
+        End If
 
         Select Case LoggerVersion.ToLower
             ' Matching ignores case, and an empty version selects the Full reader.

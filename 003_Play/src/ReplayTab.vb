@@ -786,10 +786,10 @@ Public Class ReplayTab
                 eView += EnumView.EventByEvent
             End If
             If Me.chkPlayViewGraph.Checked Then
-                eView += EnumView.Graph
+                eView += EnumView.Chart
             End If
             If Me.chkPlayViewParam.Checked Then
-                eView += EnumView.Params
+                eView += EnumView.AnalysisParameters
             End If
             If eView = EnumView.None Then
                 MsgBox("Select at least one view on the data", MsgBoxStyle.Exclamation, "Inputlog")
