@@ -8,7 +8,8 @@ runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.ex
 passed=0; failed=0; status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     out=$(xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1) || status=1
-    echo "$out"
+    # The programs' own console lines are left out; the runner's lines are indented.
+    echo "$out" | grep -E '^(\s|=== |.?.?.?xUnit)'
     line=$(echo "$out" | grep -E '^ *[^ ]+ +Total: ' | tail -1)
     [ -z "$line" ] && { status=1; continue; }
     total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')

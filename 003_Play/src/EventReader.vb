@@ -2,7 +2,7 @@ Imports System.Xml
 
 ''' <summary>
 ''' Reads the change log: one row per event, the element name in column 0 and the values in the
-''' column order of AbstractCppReaderAdapter.eventIndexes.
+''' column order of AbstractCppReaderAdapter.eventIndexes, an empty string where the event has none.
 ''' </summary>
 Public Class EventReader
 
@@ -21,7 +21,7 @@ Public Class EventReader
     Public Function getInputEvents() As IList(Of IList(Of String))
         Dim rows As IList(Of IList(Of String)) = New List(Of IList(Of String))
         For Each node As XmlNode In doc.SelectSingleNode(My.Resources.Session).ChildNodes
-            Dim row As IList(Of String) = Values(node, AbstractCppReaderAdapter.eventIndexes)
+            Dim row As IList(Of String) = Values(node, AbstractCppReaderAdapter.eventIndexes, String.Empty)
             row(0) = node.Name
             rows.Add(row)
         Next
@@ -45,16 +45,16 @@ Public Class EventReader
 
     ''' <summary>
     ''' The inner text of the node that each key (an XPath) selects under node, in key order, or
-    ''' Nothing where the file has none.
+    ''' missing where the file has none.
     ''' </summary>
-    Friend Shared Function Values(ByVal node As XmlNode, ByVal keys As IList(Of String)) As IList(Of String)
+    Friend Shared Function Values(ByVal node As XmlNode, ByVal keys As IList(Of String), ByVal missing As String) As IList(Of String)
         Dim row As IList(Of String) = New List(Of String)
         For Each key As String In keys
             Dim valueNode As XmlNode = node.SelectSingleNode(key)
             If valueNode IsNot Nothing Then
                 row.Add(valueNode.InnerText)
             Else
-                row.Add(Nothing)
+                row.Add(missing)
             End If
         Next
         Return row

@@ -20,7 +20,7 @@ Public Class FragmentReader
     Public Function getFragments() As IList(Of IList(Of String))
         Dim rows As IList(Of IList(Of String)) = New List(Of IList(Of String))
         For Each node As XmlNode In doc.SelectSingleNode(My.Resources.Session).ChildNodes
-            rows.Add(EventReader.Values(node, AbstractCppReaderAdapter.fragmentIndexes))
+            rows.Add(EventReader.Values(node, AbstractCppReaderAdapter.fragmentIndexes, Nothing))
         Next
         Return rows
     End Function

@@ -244,8 +244,11 @@ Public Class MatrixForm
             column.Unique = False
             column.AutoIncrement = False
             table.Columns.Add(column)
-            ' The grid column exists here because adding to the bound table generates it. It takes
-            ' the last display position.
+            ' Adding to the bound table generates the grid column, in the last display position.
+            ' Mono's grid generates none, so it is added to the grid here.
+            If DataGrid.Columns(column.ColumnName) Is Nothing Then
+                DataGrid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = columnKey, .DataPropertyName = columnKey})
+            End If
             DataGrid.Columns(column.ColumnName).HeaderText = newColumn.ColumnName
             DataGrid.Columns(column.ColumnName).ToolTipText = newColumn.Description
             Dim menuItem As System.Windows.Forms.ToolStripMenuItem

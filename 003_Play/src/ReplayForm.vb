@@ -111,7 +111,7 @@ Public Class ReplayForm
     ''' <summary>Hands the total of the progress count to the splash screen of the replay loading.</summary>
     Public Shared Sub setMaximumProgress(ByVal total As Integer)
         If mSplash IsNot Nothing Then
-            mSplash.setMaximumProgress(total)
+            mSplash.Invoke(New Action(Of Integer)(AddressOf mSplash.setMaximumProgress), total)
         End If
     End Sub
 

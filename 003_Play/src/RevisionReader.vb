@@ -24,7 +24,7 @@ Public Class RevisionReader
         Dim rows As IList(Of IList(Of Object)) = New List(Of IList(Of Object))
         Dim sequenceColumn As Integer = AbstractCppReaderAdapter.revisionIndexes.IndexOf(My.Resources.AbsoluteNumber)
         For Each node As XmlNode In doc.SelectSingleNode(My.Resources.Session).SelectNodes(My.Resources.Revision)
-            Dim row As IList(Of Object) = New List(Of Object)(EventReader.Values(node, AbstractCppReaderAdapter.revisionIndexes))
+            Dim row As IList(Of Object) = New List(Of Object)(EventReader.Values(node, AbstractCppReaderAdapter.revisionIndexes, Nothing))
             If row(sequenceColumn) Is Nothing Then
                 row(sequenceColumn) = "0"
             End If

@@ -21,7 +21,12 @@ Public NotInheritable Partial Class SplashScreen1
     End Sub
 
     Public Sub Log(ByVal message As String) Implements IStatusLogger.Log
-        lblStatus.Text = message
+        ' The label belongs to the splash screen's own thread, so other threads queue the text there.
+        If Me.InvokeRequired = True Then
+            Me.BeginInvoke(New Action(Of String)(AddressOf Log), message)
+        Else
+            lblStatus.Text = message
+        End If
     End Sub
 
     Sub New()

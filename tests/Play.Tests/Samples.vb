@@ -1,0 +1,28 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>The sample sessions under tests/samples, and copies of them with edits.</summary>
+Module Samples
+
+    Public Function SamplePath(ByVal folder As String, Optional ByVal suffix As String = ".xml") As String
+        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "samples", folder, "session" & suffix)
+    End Function
+
+    ''' <summary>Copies a sample session to a new folder, replacing text in one of its files.</summary>
+    Public Function EditedSample(ByVal folder As String, ByVal suffix As String, ByVal oldText As String, ByVal newText As String) As String
+        Dim target As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(target)
+        For Each file As String In Directory.GetFiles(Path.GetDirectoryName(SamplePath(folder)))
+            System.IO.File.Copy(file, Path.Combine(target, Path.GetFileName(file)))
+        Next
+        Dim edited As String = Path.Combine(target, "session" & suffix)
+        Dim text As String = System.IO.File.ReadAllText(edited)
+        Assert.Contains(oldText, text)
+        System.IO.File.WriteAllText(edited, text.Replace(oldText, newText))
+        Return Path.Combine(target, "session.xml")
+    End Function
+
+    Public Function Controller(ByVal folder As String) As Play.DataController
+        Return New Play.DataController(SamplePath(folder), SamplePath(folder, "-endnotation.xml"), SamplePath(folder, "-revisionanalysis.xml"), New Play.DefaultStatusLogger, "none")
+    End Function
+
+End Module

@@ -1,0 +1,104 @@
+Imports Play
+
+Public Class ViewTests
+
+    Private Class Drag
+        Inherits BorderlessSizeableForm
+        Public Sub Mouse(ByVal down As Point, ByVal ParamArray moves As Point())
+            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, down.X, down.Y, 0))
+            For Each move As Point In moves
+                OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, move.X, move.Y, 0))
+            Next
+            OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, moves.Last.X, moves.Last.Y, 0))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub AViewMovesAndResizesWithTheMouse()
+        Dim view As New Drag
+        view.Show()
+        view.Bounds = New Rectangle(100, 100, 300, 200)
+
+        view.Mouse(New Point(50, 50), New Point(80, 70))
+        Assert.Equal(New Rectangle(130, 120, 300, 200), view.Bounds)
+
+        view.Mouse(New Point(299, 100), New Point(349, 100))
+        Assert.Equal(New Rectangle(130, 120, 350, 200), view.Bounds)
+        view.Mouse(New Point(349, 100), New Point(2000, 100))
+        Assert.Equal(600, view.Width)
+        view.Close()
+    End Sub
+
+    Private Shared Function Colours(ByVal chart As ChartForm) As ISet(Of Integer)
+        Dim file As String = Path.GetTempFileName()
+        chart.SaveChart(file, 500, 500)
+        Dim found As New HashSet(Of Integer)
+        Using image As New Bitmap(file)
+            For x As Integer = 0 To image.Width - 1
+                For y As Integer = 0 To image.Height - 1
+                    found.Add(image.GetPixel(x, y).ToArgb())
+                Next
+            Next
+        End Using
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub TheChartPaintsTheStatisticsAndANarrowedRange()
+        Dim chart As New ChartForm(Controller("full"))
+        chart.Show()
+        Dim statistics As Color() = {Color.Red, Color.Blue, Color.LimeGreen, Color.Yellow}
+
+        Assert.Superset(New HashSet(Of Integer)(statistics.Select(Function(c) c.ToArgb())), Colours(chart))
+
+        chart.cmbRangeMin.SelectedItem = "0:00:01"
+        chart.cmbRangeMax.SelectedItem = "0:00:05"
+        Assert.Superset(New HashSet(Of Integer)(statistics.Take(2).Select(Function(c) c.ToArgb())), Colours(chart))
+        chart.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheNewColumnDialogRefusesEmptyAndTakenNames()
+        Dim matrix As New MatrixForm(Controller("full"))
+        Dim dialog As New NewColumnDialogBox(matrix, 1, "", "")
+        dialog.Show()
+        dialog.btnOK.PerformClick()
+        Assert.NotEqual(DialogResult.OK, dialog.DialogResult)
+        dialog.txtColumnName.Text = "Pause"
+        dialog.btnOK.PerformClick()
+        Assert.NotEqual(DialogResult.OK, dialog.DialogResult)
+        dialog.txtColumnName.Text = "Fluency"
+        dialog.txtDescription.Text = "Characters per minute"
+        dialog.btnOK.PerformClick()
+        Assert.Equal(DialogResult.OK, dialog.DialogResult)
+        Assert.Equal("Fluency", dialog.ColumnName)
+        Assert.Equal("Characters per minute", dialog.Description)
+
+        Dim rename As New NewColumnDialogBox(matrix, 2, "Pause", "Pause before the revision (ms)")
+        rename.Show()
+        rename.btnOK.PerformClick()
+        Assert.Equal(DialogResult.OK, rename.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub TheParameterMatrixGainsANewColumn()
+        Dim matrix As New MatrixForm(Controller("full"))
+        matrix.Show()
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    Dim dialog As NewColumnDialogBox = Application.OpenForms.OfType(Of NewColumnDialogBox).FirstOrDefault()
+                                    If dialog IsNot Nothing Then
+                                        answer.Stop()
+                                        dialog.txtColumnName.Text = "Fluency"
+                                        dialog.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        matrix.btnNewColumn.PerformClick()
+
+        Assert.Equal("Fluency", matrix.DataGrid.Columns("CustomParameter0").HeaderText)
+        Assert.False(matrix.checkColumnNameAvailable("Fluency"))
+        matrix.Close()
+    End Sub
+
+End Class
