@@ -5,9 +5,11 @@ cd "$(dirname "$0")"
 bash build.sh || exit 1
 export MONO_IOMAP=all
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+# The tests write settings to the registry, which Mono keeps under $HOME: give them their own.
+home=$(mktemp -d)
 passed=0; failed=0; status=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
-    out=$(xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1) || status=1
+    out=$(HOME=$home xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1) || status=1
     # The programs' own console lines are left out; the runner's lines are indented.
     echo "$out" | grep -E '^(\s|=== |.?.?.?xUnit)'
     line=$(echo "$out" | grep -E '^ *[^ ]+ +Total: ' | tail -1)

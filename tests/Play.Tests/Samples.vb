@@ -21,6 +21,29 @@ Module Samples
         Return Path.Combine(target, "session.xml")
     End Function
 
+    ''' <summary>
+    ''' Runs action and answers each message box that it shows with the button named answer;
+    ''' returns how many boxes there were.
+    ''' </summary>
+    Public Function AnswerMessages(ByVal answer As String, ByVal action As Action) As Integer
+        Dim answered As New HashSet(Of Form)
+        Dim answerer As New Timer With {.Interval = 50}
+        AddHandler answerer.Tick, Sub()
+                                      For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(form) form.GetType().Name = "MessageBoxForm").ToList()
+                                          If answered.Add(box) Then
+                                              box.Controls.OfType(Of Button).Single(Function(button) button.Text = answer).PerformClick()
+                                          End If
+                                      Next
+                                  End Sub
+        answerer.Start()
+        Try
+            action()
+        Finally
+            answerer.Stop()
+        End Try
+        Return answered.Count
+    End Function
+
     Public Function Controller(ByVal folder As String) As Play.DataController
         Return New Play.DataController(SamplePath(folder), SamplePath(folder, "-endnotation.xml"), SamplePath(folder, "-revisionanalysis.xml"), New Play.DefaultStatusLogger, "none")
     End Function
