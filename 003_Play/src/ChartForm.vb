@@ -536,7 +536,8 @@ Public Class ChartForm
         revisionBarLeftBottomPoint = New Point(origin.X, origin.Y + revisionBarHeight)
         unitX = (infinity.X - origin.X) / Math.Max(maxKey - minKey, 1)
         unitY = (origin.Y - infinity.Y) / Math.Max(topValue, 1)
-        labelDiffX = Math.Max((maxKey - minKey) \ labelledValues, 1)
+        ' The x labels show whole seconds, so they are at least a second apart.
+        labelDiffX = Math.Max((maxKey - minKey) \ labelledValues, 1000)
         labelDiffY = Math.Max(topValue \ labelledValues, 1)
 
         maxPauseSize = 1

@@ -81,6 +81,21 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub TheParameterMatrixSavesAnAnalysisThatLoadsBack()
+        Dim folder As String = Path.GetDirectoryName(EditedSample("full", ".xml", "<session", "<session"))
+        Dim matrix As New MatrixForm(New DataController(Path.Combine(folder, "session.xml"), Path.Combine(folder, "session-endnotation.xml"), Path.Combine(folder, "session-revisionanalysis.xml"), New DefaultStatusLogger, "none"))
+        matrix.Show()
+
+        Assert.Equal(1, AnswerMessages("OK", Sub() matrix.btnSave.PerformClick()))
+        Dim saved As String = Path.Combine(folder, "session-revisionanalysis0.xml")
+        Dim reloaded As New DataController(Path.Combine(folder, "session.xml"), Path.Combine(folder, "session-endnotation.xml"), saved, New DefaultStatusLogger, "none")
+        Assert.Equal(5, reloaded.RevisionCount)
+        Assert.Equal("Pause", reloaded.mAnalysisParameterHeaderTable("pausetime"))
+        Assert.Equal({0, 1, 2, 3, 4}, reloaded.getRevisions.Values.Select(Function(revision) revision.SequenceNumber).ToArray())
+        matrix.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheParameterMatrixGainsANewColumn()
         Dim matrix As New MatrixForm(Controller("full"))
         matrix.Show()
