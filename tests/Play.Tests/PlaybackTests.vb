@@ -36,6 +36,15 @@ Public Class PlaybackTests
         Assert.Equal("Hello world", text())
         Assert.True(toolbar.tsbReset.Enabled)
 
+        ' Play steps event by event on the timer, 150 ms apart, to the end of the session.
+        toolbar.tsbPlay.PerformClick()
+        Dim until As Date = Date.Now.AddSeconds(10)
+        Do While toolbar.tsbPlay.Enabled AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Assert.Equal("Hello!", text())
+
         ' The close labels hide a view and the toolbar; the replay window's menu shows them again.
         Click(toolbar.lblClose)
         Click(notation.lblClose)
