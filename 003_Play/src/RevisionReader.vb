@@ -5,32 +5,22 @@ Imports System.Xml
 ''' AbstractCppReaderAdapter.revisionIndexes, and its header parameters.
 ''' </summary>
 Public Class RevisionReader
-
-    Private doc As XmlDocument
-    Private errorMessage As String = String.Empty
-
-    Public Sub read(ByVal fileName As String)
-        doc = EventReader.Load(fileName, errorMessage)
-    End Sub
-
-    Public Function getErrorMessage() As String
-        Return errorMessage
-    End Function
+    Inherits LogFileReader
 
     ''' <summary>
     ''' A row without a sequence number is sequence 0: a saved analysis leaves it out for 0.
     ''' </summary>
     Public Function getRevisions() As IList(Of IList(Of Object))
-        Dim rows As IList(Of IList(Of Object)) = New List(Of IList(Of Object))
+        Dim revisions As IList(Of IList(Of Object)) = New List(Of IList(Of Object))
         Dim sequenceColumn As Integer = AbstractCppReaderAdapter.revisionIndexes.IndexOf(My.Resources.AbsoluteNumber)
         For Each node As XmlNode In doc.SelectSingleNode(My.Resources.Session).SelectNodes(My.Resources.Revision)
-            Dim row As IList(Of Object) = New List(Of Object)(EventReader.Values(node, AbstractCppReaderAdapter.revisionIndexes, Nothing))
+            Dim row As IList(Of Object) = New List(Of Object)(Values(node, AbstractCppReaderAdapter.revisionIndexes, Nothing))
             If row(sequenceColumn) Is Nothing Then
                 row(sequenceColumn) = "0"
             End If
-            rows.Add(row)
+            revisions.Add(row)
         Next
-        Return rows
+        Return revisions
     End Function
 
     ''' <summary>
@@ -38,15 +28,15 @@ Public Class RevisionReader
     ''' index and its description.
     ''' </summary>
     Public Function getHeaders() As IList(Of IList(Of String))
-        Dim rows As IList(Of IList(Of String)) = New List(Of IList(Of String))
+        Dim headers As IList(Of IList(Of String)) = New List(Of IList(Of String))
         Dim header As XmlNode = doc.SelectSingleNode(My.Resources.Header)
         If header Is Nothing Then
             Return Nothing
         End If
         For Each node As XmlNode In header.ChildNodes
-            rows.Add(New List(Of String)(New String() {node.Name, Attribute(node, My.Resources.CustomParameterName), Attribute(node, My.Resources.Index), node.InnerText}))
+            headers.Add(New List(Of String)(New String() {node.Name, Attribute(node, My.Resources.CustomParameterName), Attribute(node, My.Resources.Index), node.InnerText}))
         Next
-        Return rows
+        Return headers
     End Function
 
     Private Function Attribute(ByVal node As XmlNode, ByVal name As String) As String
