@@ -741,14 +741,14 @@ Public Class ChartForm
 
     ''' <summary>
     ''' Steps at most one event per scroll, once the slider passes halfway to the neighbouring key.
-    ''' For example, current 1000 and next 1600 jumps when the value exceeds 1300. currentEventKey
-    ''' must be in keys and have a neighbour on the side being moved to.
+    ''' For example, current 1000 and next 1600 jumps when the value exceeds 1300. With no
+    ''' neighbouring key on the side being moved to, nothing happens.
     ''' </summary>
     Private Sub trkEvent_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trkEvent.Scroll
         Dim index As Integer = keys.IndexOf(currentEventKey)
-        If trkEvent.Value > currentEventKey AndAlso trkEvent.Value - currentEventKey > (keys(index + 1) - currentEventKey) / 2 Then
+        If index < keys.Count - 1 AndAlso trkEvent.Value > currentEventKey AndAlso trkEvent.Value - currentEventKey > (keys(index + 1) - currentEventKey) / 2 Then
             mDataController.JumpToNextEvent()
-        ElseIf trkEvent.Value < currentEventKey AndAlso currentEventKey - trkEvent.Value > (currentEventKey - keys(index - 1)) / 2 Then
+        ElseIf index > 0 AndAlso trkEvent.Value < currentEventKey AndAlso currentEventKey - trkEvent.Value > (currentEventKey - keys(index - 1)) / 2 Then
             mDataController.JumpToPreviousEvent()
         End If
     End Sub

@@ -375,10 +375,10 @@ Public Class DataController
 
         If Me.mCurrentRevisionNumber = Me.revisionList.Count - 1 Then
             ' Past event 0 the cursor goes back to the start of the same revision. At event 0 it
-            ' steps back a whole revision.
+            ' steps back a whole revision, unless this is the first.
             If previousRevisionEventNumber > 0 Then
                 NotifyObservers(EnumTypeEvent.PREVIOUS_REVISION, (previousRevisionEventNumber + 1 - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber))), CurrentRevision)
-            Else
+            ElseIf Me.mCurrentRevisionNumber > 0 Then
                 Me.PreviousRevision()
                 NotifyObservers(EnumTypeEvent.PREVIOUS_REVISION, (Me.revisionList(Me.mCurrentRevisionNumber).getInputEvents.Count - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber))), CurrentRevision)
             End If
@@ -388,7 +388,7 @@ Public Class DataController
             If previousRevisionEventNumber > 0 Then
 
                 NotifyObservers(EnumTypeEvent.PREVIOUS_REVISION, (previousRevisionEventNumber + 1 - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber))), CurrentRevision)
-            Else
+            ElseIf Me.mCurrentRevisionNumber > 0 Then
                 Me.PreviousRevision()
                 Console.WriteLine(Me.mCurrentRevisionNumber)
                 NotifyObservers(EnumTypeEvent.PREVIOUS_REVISION, (Me.revisionList(Me.mCurrentRevisionNumber).getInputEvents.Count - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber))), CurrentRevision)
@@ -461,6 +461,8 @@ Public Class DataController
                     ' PauseSize enumeration order, which is the pause before the next event.
                     Dim pauseArray As New ArrayList(DirectCast(activePauseSize.Keys, System.Collections.ICollection))
                     Dim objects As New ArrayList(DirectCast(activePauseSize.Values, System.Collections.ICollection))
+                    ' Before the first event, that is the pause before event 0.
+                    If Me.mCurrentRevisionEventNumber < 0 Then Return objects(0)
                     Dim indexCurrentRevision As Integer = pauseArray.IndexOf(CurrentRevisionEvent.StartTime)
                     Return objects(indexCurrentRevision + 1)
                 End If

@@ -9,7 +9,7 @@ Public Class ReplayForm
     Private Shared mMessage As String = String.Empty
     Private Shared mSplash As SplashScreen1
 
-    Private dataController As DataController
+    Friend dataController As DataController
     Private toolbar As PlayToolbar
     ''' <summary>The menu item that shows each view, or the toolbar, again.</summary>
     Private menuItems As New Dictionary(Of Form, ToolStripMenuItem)

@@ -2,8 +2,18 @@ Imports Play
 
 Public Class PlaybackTests
 
-    Private Shared Sub Click(ByVal label As Label)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {EventArgs.Empty})
+    ''' <summary>Raises a control's event as a user's click or slide does, through its On method.</summary>
+    Private Shared Sub Raise(ByVal control As Control, ByVal method As String)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Runs the message loop, and so the playback timer, while condition holds, for at most ten seconds.</summary>
+    Private Shared Sub PumpWhile(ByVal condition As Func(Of Boolean))
+        Dim until As Date = Date.Now.AddSeconds(10)
+        Do While condition() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
     End Sub
 
     <Fact>
@@ -38,16 +48,12 @@ Public Class PlaybackTests
 
         ' Play steps event by event on the timer, 150 ms apart, to the end of the session.
         toolbar.tsbPlay.PerformClick()
-        Dim until As Date = Date.Now.AddSeconds(10)
-        Do While toolbar.tsbPlay.Enabled AndAlso Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        PumpWhile(Function() toolbar.tsbPlay.Enabled)
         Assert.Equal("Hello!", text())
 
         ' The close labels hide a view and the toolbar; the replay window's menu shows them again.
-        Click(toolbar.lblClose)
-        Click(notation.lblClose)
+        Raise(toolbar.lblClose, "OnClick")
+        Raise(notation.lblClose, "OnClick")
         Assert.False(toolbar.Visible)
         Assert.False(notation.Visible)
         Dim menu As ToolStripMenuItem = CType(replay.MainMenuStrip.Items(0), ToolStripMenuItem)
@@ -55,6 +61,47 @@ Public Class PlaybackTests
         toolbarItem.PerformClick()
         Assert.True(toolbar.Visible)
         replay.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PlayFromTheStartWaitsTheSessionsOwnPauses()
+        ' At 10 % the six seconds of the session take well under one.
+        Dim replay As New ReplayForm(SamplePath("full"), SamplePath("full", "-endnotation.xml"), SamplePath("full", "-revisionanalysis.xml"), EnumView.EventByEvent, EnumPauseStyle.VARIABLE, 10, 150, "none")
+        replay.Show()
+        Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        toolbar.tsbPlay.PerformClick()
+        PumpWhile(Function() toolbar.tsbPlay.Enabled)
+        Assert.Equal("Hello!", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
+        replay.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RewindByRevisionStopsAtTheStart()
+        Dim replay As New ReplayForm(SamplePath("full"), SamplePath("full", "-endnotation.xml"), SamplePath("full", "-revisionanalysis.xml"), EnumView.EventByEvent, EnumPauseStyle.FIXED, 100, 10, "none")
+        replay.Show()
+        Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        Dim controller As DataController = replay.dataController
+        toolbar.tsbFullText.PerformClick()
+        ' The first rewind stops at the start of the last revision; the second goes on to the start.
+        For Each click As Integer In {1, 2}
+            toolbar.tsbRewByRev.PerformClick()
+            PumpWhile(Function() controller.Running)
+        Next
+        Assert.Equal({0, 0}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+        Assert.Equal("", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
+        replay.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheTrackBarGoesNoFurtherBackThanTheFirstEvent()
+        Dim controller As DataController = Samples.Controller("full")
+        Dim chart As New ChartForm(controller)
+        chart.Show()
+        controller.JumpToNextEvent()
+        chart.trkEvent.Value = chart.trkEvent.Minimum
+        Raise(chart.trkEvent, "OnScroll")
+        Assert.Equal({0, 0}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+        chart.Close()
     End Sub
 
 End Class
