@@ -177,7 +177,7 @@ Public MustInherit Class AbstractCppReaderAdapter
             currentRevision = New Revision(startTimeMillis, revisionEndTimeMillis, revisions.Count, absNr, relNr, [Enum].Parse(GetType(EnumRevisionType), revisionType.ToString))
 
             If absNr < 0 Then
-                Throw New InvalidDataException("Absolute revision number can't be lower than 1")
+                Throw New InvalidDataException("Absolute revision number can't be lower than 0")
             ElseIf startTimeMillis > revisionEndTimeMillis Then
                 Throw New InvalidDataException("End time revision should be greater than or equal to start time")
             End If
@@ -225,7 +225,7 @@ Public MustInherit Class AbstractCppReaderAdapter
                             If eventCounter = 0 Then
                                 content = String.Empty
                             Else
-                                content = eventProperties.Item(eventIndexes.IndexOf(My.Resources.Content)).ToString
+                                content = CStr(eventProperties.Item(eventIndexes.IndexOf(My.Resources.Content)))
                                 If content Is Nothing Then
                                     content = String.Empty
                                 End If

@@ -502,14 +502,15 @@ Public Class ChartForm
             'drawing the rectangle an filling it up
             g.FillRectangle(fillBrush, RectangleOnPanel)
             For Each item As Revision In Me.mDataController.getRevisions.Values
-                ' Revisions with SequenceNumber 0 get no marker.
-                If item.SequenceNumber <> 0 Then
-                    g.DrawLine(revisionBrush, New Point(Math.Ceiling(Me.revisionBarLeftBottomPoint.X + (item.StartTime * Me.unitX)), Me.revisionBarLeftBottomPoint.Y - 1), New Point(Math.Ceiling(Me.revisionBarLeftBottomPoint.X + (item.StartTime * Me.unitX)), Me.origin.Y + 1))
+                ' Revisions with SequenceNumber 0, and those outside the range, get no marker.
+                If item.SequenceNumber <> 0 AndAlso item.StartTime >= minKey AndAlso item.StartTime <= maxKey Then
+                    g.DrawLine(revisionBrush, New Point(Math.Ceiling(Me.revisionBarLeftBottomPoint.X + ((item.StartTime - minKey) * Me.unitX)), Me.revisionBarLeftBottomPoint.Y - 1), New Point(Math.Ceiling(Me.revisionBarLeftBottomPoint.X + ((item.StartTime - minKey) * Me.unitX)), Me.origin.Y + 1))
                 End If
             Next
 
             'Disposing the brush
             fillBrush.Dispose()
+            revisionBrush.Dispose()
 
         End If
 
@@ -823,19 +824,20 @@ Public Class ChartForm
 
 
     ''' <summary>
-    ''' File.Create overwrites any existing file at that path.
+    ''' Saves Graph.png in the user's documents folder. File.Create overwrites any existing file at
+    ''' that path.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim blt As New Bitmap(pnlChart.Width, pnlChart.Height)
         Dim rect = pnlChart.ClientRectangle
         pnlChart.DrawToBitmap(blt, rect)
-        Dim fs As FileStream = File.Create("C:\Graph.png")
-        pnlChart.DrawToBitmap(blt, rect)
+        Using fs As FileStream = File.Create(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Graph.png"))
+            pnlChart.DrawToBitmap(blt, rect)
 
-        blt.Save(fs, Imaging.ImageFormat.Png)
+            blt.Save(fs, Imaging.ImageFormat.Png)
 
-        blt.Dispose()
-        fs.Close()
+            blt.Dispose()
+        End Using
     End Sub
 
     ''' <summary>
@@ -847,13 +849,13 @@ Public Class ChartForm
         Dim rect = pnlChart.ClientRectangle
         pnlChart.DrawToBitmap(blt, rect)
 
-        Dim fs As FileStream = File.Create(name)
-        pnlChart.DrawToBitmap(blt, rect)
+        Using fs As FileStream = File.Create(name)
+            pnlChart.DrawToBitmap(blt, rect)
 
-        blt.Save(fs, Imaging.ImageFormat.Png)
+            blt.Save(fs, Imaging.ImageFormat.Png)
 
-        blt.Dispose()
-        fs.Close()
+            blt.Dispose()
+        End Using
     End Sub
 
 

@@ -292,8 +292,9 @@ Public Class DataController
     End Sub
 
     Private Sub PreviousEvent()
-        ' At event 0 of the first revision, the timer only stops and no notification is sent.
-        If Me.mCurrentRevisionEventNumber = 0 Then
+        ' At event 0 of the first revision, or before it, the timer only stops and no notification
+        ' is sent.
+        If Me.mCurrentRevisionEventNumber <= 0 Then
             If Me.mCurrentRevisionNumber > 0 Then
                 Me.PreviousRevision()
                 Me.mCurrentRevisionEventNumber = Me.revisionList(Me.mCurrentRevisionNumber).Count - 1

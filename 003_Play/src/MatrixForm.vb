@@ -341,7 +341,7 @@ Public Class MatrixForm
             fileName = defaultFileName
         End If
 
-        Dim xmlWriter As XmlTextWriter = New XmlTextWriter(fileName, System.Text.Encoding.UTF8)
+        Using xmlWriter As XmlTextWriter = New XmlTextWriter(fileName, System.Text.Encoding.UTF8)
         With xmlWriter
             .Formatting = Formatting.Indented
             .Indentation = 4
@@ -534,6 +534,7 @@ Public Class MatrixForm
             .WriteEndDocument()
             .Close()
         End With
+        End Using
         MsgBox("File '" + fileName + "' was succesfully saved.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Inputlog")
     End Sub ' btnSave_Click
 
@@ -581,6 +582,8 @@ Public Class MatrixForm
                 Else
                     analysisParameterDescriptionTable(DataGrid.Columns(e.ColumnIndex).Name) = " "
                 End If
+                ' The View menu lists the display names, so it is rebuilt with the new one.
+                createMenu()
             End If
         End If
     End Sub
@@ -621,7 +624,7 @@ Public Class MatrixForm
         dataGridCol = Me.DataGrid.Columns(e.ColumnIndex)
         Dim answer As MsgBoxResult = MsgBox("New value for column " + dataGridCol.Name + ", row " + CStr(e.RowIndex + 1) +
             " has wrong data type or format , expected data type: " + dataGridCol.ValueType.Name + vbNewLine +
-            "Click Cancel to revert value to " & Me.DataGrid.Item(e.ColumnIndex, e.RowIndex).Value, MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Inputlog - Cell value type mismatch")
+            "Click Cancel to revert value to " & Me.DataGrid.Item(e.ColumnIndex, e.RowIndex).Value, MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, "Inputlog - Cell value type mismatch")
 
         ' Cancel reverts the cell through CancelEdit. In either case ThrowException is cleared so
         ' the grid raises no exception of its own.

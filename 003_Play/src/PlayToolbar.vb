@@ -22,6 +22,11 @@ Public Class PlayToolbar
     ''' It is filled in Load.
     ''' </summary>
     Dim finalRevisionBySeqNr As IDictionary(Of Integer, Integer)
+    ''' <summary>
+    ''' True while cmbCurrRevNr_SelectedIndexChanged jumps, so the notifications of each step leave
+    ''' its handler detached.
+    ''' </summary>
+    Private jumping As Boolean
 
     Public Sub New(ByVal dataController As DataController)
         mDataController = dataController
@@ -63,7 +68,8 @@ Public Class PlayToolbar
         ' controller. For example, the normal radio resets FixedPauseSize to 150. selectedPct and
         ' selectedPause were read above, so they keep the earlier values.
         If mDataController.PauseStyle = EnumPauseStyle.FIXED Then
-            If mDataController.PausePct = 100 Then
+            ' Fixed pauses other than the normal 150 ms keep their size under the fixed radio.
+            If mDataController.FixedPauseSize = 150 Then
                 radPlayPauseNormal.Checked = True
             Else
                 radPlayPauseFixed.Checked = True
@@ -91,9 +97,10 @@ Public Class PlayToolbar
         EnableBackwardButtons(mDataController.CurrentRevisionNumber > 0 OrElse mDataController.CurrentRevisionEventNumber > 0)
 
         ' The combo box is synced with the handler detached, so this update does not start a jump.
+        ' During a jump the handler stays detached until the jump ends.
         RemoveHandler cmbCurrRevNr.SelectedIndexChanged, AddressOf cmbCurrRevNr_SelectedIndexChanged
-        cmbCurrRevNr.SelectedItem = mDataController.CurrentRevisionNumber
-        AddHandler cmbCurrRevNr.SelectedIndexChanged, AddressOf cmbCurrRevNr_SelectedIndexChanged
+        cmbCurrRevNr.SelectedItem = mDataController.CurrentRevision.SequenceNumber
+        If Not jumping Then AddHandler cmbCurrRevNr.SelectedIndexChanged, AddressOf cmbCurrRevNr_SelectedIndexChanged
     End Sub
 
     Private Sub EnableBackwardButtons(ByVal enabled As Boolean)
@@ -132,8 +139,8 @@ Public Class PlayToolbar
             Next
         End If
 
-        lstPercentages.SelectedItem = mDataController.PausePct
-        lstFixedPauseSizes.SelectedItem = mDataController.FixedPauseSize
+        lstPercentages.SelectedItem = CStr(mDataController.PausePct)
+        lstFixedPauseSizes.SelectedItem = CStr(mDataController.FixedPauseSize)
 
         ' The jump handler has no Handles clause. It is attached only after the list and the map
         ' are filled.
@@ -193,7 +200,7 @@ Public Class PlayToolbar
             selectedPct = lstPercentages.SelectedItem
             mDataController.PausePct = selectedPct
         Else
-            lstPercentages.SelectedItem = selectedPct
+            lstPercentages.SelectedItem = CStr(selectedPct)
         End If
     End Sub
     '<summary>Sets the FixedPauseSizes's FixedPauseSize using the value selected in the listbox</summary>
@@ -204,7 +211,7 @@ Public Class PlayToolbar
             selectedPause = lstFixedPauseSizes.SelectedItem
             mDataController.FixedPauseSize = selectedPause
         Else
-            lstFixedPauseSizes.SelectedItem = selectedPause
+            lstFixedPauseSizes.SelectedItem = CStr(selectedPause)
         End If
     End Sub
     '<summary>Sets the PauseStyle to Fixed PauseSize and Percentage to 100%</summary>
@@ -229,7 +236,7 @@ Public Class PlayToolbar
                 selectedPct = lstPercentages.SelectedItem
                 mDataController.PausePct = selectedPct
             Else
-                lstPercentages.SelectedItem = selectedPct
+                lstPercentages.SelectedItem = CStr(selectedPct)
             End If
             lstPercentages.Enabled = True
             lstFixedPauseSizes.Enabled = False
@@ -252,14 +259,14 @@ Public Class PlayToolbar
         ' On check, the list value is taken if one is selected. Otherwise the last accepted pause
         ' size is restored.
         If radPlayPauseFixed.Checked Then
-            lstPercentages.Focus()
+            lstFixedPauseSizes.Focus()
             mDataController.PauseStyle = EnumPauseStyle.FIXED
             mDataController.PausePct = 100
             If lstFixedPauseSizes.SelectedItem IsNot Nothing Then
                 selectedPause = lstFixedPauseSizes.SelectedItem
                 mDataController.FixedPauseSize = selectedPause
             Else
-                lstFixedPauseSizes.SelectedItem = selectedPause
+                lstFixedPauseSizes.SelectedItem = CStr(selectedPause)
             End If
             lstPercentages.Enabled = False
             lstFixedPauseSizes.Enabled = True
@@ -272,6 +279,7 @@ Public Class PlayToolbar
         ' The handler stays detached for the whole jump and is reattached at the end, so the
         ' reselect below does not run this handler again.
         RemoveHandler cmbCurrRevNr.SelectedIndexChanged, AddressOf cmbCurrRevNr_SelectedIndexChanged
+        jumping = True
         Dim seqNumberSelected As Integer
         ' Items are the Integer sequence numbers added in Load. Each one has a key in
         ' finalRevisionBySeqNr, because both are filled in the same loop.
@@ -294,6 +302,7 @@ Public Class PlayToolbar
         End If
         ' Puts the user's choice back in case the selection changed while stepping.
         cmbCurrRevNr.SelectedItem = seqNumberSelected
+        jumping = False
         AddHandler cmbCurrRevNr.SelectedIndexChanged, AddressOf cmbCurrRevNr_SelectedIndexChanged
     End Sub
 

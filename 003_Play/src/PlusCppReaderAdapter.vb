@@ -55,7 +55,7 @@ Public Class PlusCppReaderAdapter
                 Dim tokens() As String = current.Split(": ".ToCharArray, StringSplitOptions.RemoveEmptyEntries) 'tokens = (format, length(s))
 
                 'check if data is correct
-                If Array.IndexOf(System.Enum.GetNames(GetType(EnumFormat)), tokens(0)) < 0 Then
+                If tokens.Length > 0 AndAlso Array.IndexOf(System.Enum.GetNames(GetType(EnumFormat)), tokens(0)) < 0 Then
                     ' Names must match EnumFormat members exactly, case included. Combined names
                     ' such as BoldItalic are accepted too.
                     Throw New InvalidDataException("Formatting '" & tokens(0) & "' not supported for WordLogger Version 2.5 Plus")
@@ -128,8 +128,9 @@ Public Class PlusCppReaderAdapter
             For Each currentInt As Integer In formatList.Keys
                 Dim formattedContent As String = My.Resources.ResourceManager.GetString(formatList(currentInt).ToString)
                 ' Emits one resource fragment per character, named after its format, with no
-                ' merging of neighbours. The index shifts from 1-based to 0-based.
-                newDoc += Replace(formattedContent, My.Resources.ContentPlaceHolder, content(currentInt - 1))
+                ' merging of neighbours. The index shifts from 1-based to 0-based, and the
+                ' character is escaped for XML.
+                newDoc += Replace(formattedContent, My.Resources.ContentPlaceHolder, System.Security.SecurityElement.Escape(content(currentInt - 1)))
             Next
 
             'REPLACE OLD CONTENT

@@ -67,7 +67,7 @@ Public Class PlusReader
                 Dim tokens() As String = current.Split(": ".ToCharArray, StringSplitOptions.RemoveEmptyEntries) 'tokens = (format, length(s))
 
                 'check if data is correct
-                If Array.IndexOf(System.Enum.GetNames(GetType(EnumFormat)), tokens(0)) < 0 Then
+                If tokens.Length > 0 AndAlso Array.IndexOf(System.Enum.GetNames(GetType(EnumFormat)), tokens(0)) < 0 Then
                     ' The match is exact and case-sensitive, and combined names like
                     ' BoldUnderlined are allowed.
                     Throw New InvalidDataException("Formatting '" & tokens(0) & "' not supported for WordLogger Version 2.5 Plus")
@@ -140,9 +140,9 @@ Public Class PlusReader
             'create documentstring
             For Each currentInt As Integer In formatList.Keys
                 Dim formattedContent As String = My.Resources.ResourceManager.GetString(formatList(currentInt).ToString)
-                ' Each character is wrapped in the resource named after its format. Keys are
-                ' 1-based, string indexes 0-based.
-                newDoc += Replace(formattedContent, My.Resources.ContentPlaceHolder, content(currentInt - 1))
+                ' Each character, escaped for XML, is wrapped in the resource named after its
+                ' format. Keys are 1-based, string indexes 0-based.
+                newDoc += Replace(formattedContent, My.Resources.ContentPlaceHolder, System.Security.SecurityElement.Escape(content(currentInt - 1)))
             Next
 
             'REPLACE OLD CONTENT

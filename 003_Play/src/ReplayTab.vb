@@ -85,15 +85,15 @@ Public Class ReplayTab
         If regkeysetts.GetValue("default path", "none") Is "none" Then
             Dim i As Integer
             i = MsgBox("It appears that this is the first time you are running Inputlog. Do you want to change the settings. Choose 'Yes' to open settings-menu, choose 'No' to apply default settings ", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Inputlog")
-            If Not (i = vbYes) Then
-                regkeysetts.SetValue("default path", Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\")
-                regkeysetts.SetValue("caps lock", 0L)
-                regkeysetts.SetValue("openMRU", 0L)
-                regkeysetts.SetValue("openTab", 0L)
-                ' First-run defaults are written only when the user declines the settings menu.
-                Dim dThreshold As Double = CDbl(2)
-                regkeysetts.SetValue("threshold", dThreshold)
-            End If
+            ' The defaults are written either way, so the question is asked once; Yes then opens the
+            ' settings menu on them.
+            regkeysetts.SetValue("default path", Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\")
+            regkeysetts.SetValue("caps lock", 0L)
+            regkeysetts.SetValue("openMRU", 0L)
+            regkeysetts.SetValue("openTab", 0L)
+            Dim dThreshold As Double = CDbl(2)
+            regkeysetts.SetValue("threshold", dThreshold)
+            If i = vbYes Then mnuToolsSettings.PerformClick()
         End If
 
         ' begin regkey voor most recenty used files
@@ -252,15 +252,18 @@ Public Class ReplayTab
         Dim drawrect As New Rectangle(664, 1, 1, 398)
         linePen = New Pen(FromArgb(233, 238, 243))
         e.Graphics.DrawRectangle(linePen, drawrect)
+        linePen.Dispose()
     End Sub
     Private Sub pnlIntro_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlIntro.Paint
         Dim fillbrush As Brush
         Dim linePen As Pen
-        Dim drawrect As New Rectangle(Me.Location, Me.Size)
+        Dim drawrect As New Rectangle(0, 0, pnlIntro.Width - 1, pnlIntro.Height - 1)
         linePen = New Pen(FromArgb(51, 51, 102))
-        e.Graphics.DrawRectangle(linePen, drawrect)
         fillbrush = New SolidBrush(FromArgb(233, 238, 243))
         e.Graphics.FillRectangle(fillbrush, drawrect)
+        e.Graphics.DrawRectangle(linePen, drawrect)
+        fillbrush.Dispose()
+        linePen.Dispose()
     End Sub
 #End Region
 
@@ -268,8 +271,21 @@ Public Class ReplayTab
 
 #Region "Menu 'FILE'"
     ''' <summary>
+    ''' Puts a data file on the play tab, with its change log, end notation and original revision
+    ''' analysis beside it, as Browse finds them.
+    ''' </summary>
+    Private Sub openPlayFile(ByVal idfPath As String)
+        Dim baseName As String = idfPath.Substring(0, idfPath.Length - 4)
+        txtPlayOpenPath.Text = idfPath
+        txtPlayChangeEventPath.Text = baseName & ".xml"
+        txtPlayEndNotationPath.Text = baseName & "-endnotation.xml"
+        txtPlayOrigRevAnalysisPath.Text = baseName & "-revisionanalysis.xml"
+        txtPlayCustomRevAnalysisPath.Text = Nothing
+        radPlayOrigRevAnalysis.Checked = True
+    End Sub
+    ''' <summary>
     ''' The openMRU and openTab settings, both 0 or 1, decide which tab receives the file. Only the
-    ''' play-tab branches put the path into txtPlayOpenPath.
+    ''' play-tab branches put the file on the play tab, through openPlayFile.
     ''' </summary>
     Private Sub mnuFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click
         Me.ofd.InitialDirectory = regkeysetts.GetValue("default path", Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\")
@@ -285,7 +301,7 @@ Public Class ReplayTab
                 If openMRU = 1 Then
                     If openTab = 1 Then
                         tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = Me.ofd.FileName
+                        openPlayFile(Me.ofd.FileName)
                     Else
                         tbcMain.SelectedIndex = 1
                     End If
@@ -297,11 +313,11 @@ Public Class ReplayTab
                             Me.tbcMain.SelectedIndex = 1
                         Case 3
                             Me.tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = Me.ofd.FileName
+                            openPlayFile(Me.ofd.FileName)
                         Case Else
                             If openTab = 1 Then
                                 tbcMain.SelectedIndex = 3
-                                txtPlayOpenPath.Text = Me.ofd.FileName
+                                openPlayFile(Me.ofd.FileName)
                             Else
                                 tbcMain.SelectedIndex = 1
                             End If
@@ -332,7 +348,7 @@ Public Class ReplayTab
             If fileopen = 1 Then
                 If openTab = 1 Then
                     tbcMain.SelectedIndex = 3
-                    txtPlayOpenPath.Text = fileString
+                    openPlayFile(fileString)
                 Else
                     tbcMain.SelectedIndex = 1
                 End If
@@ -342,11 +358,11 @@ Public Class ReplayTab
                         Me.tbcMain.SelectedIndex = 1
                     Case 3
                         Me.tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = fileString
+                        openPlayFile(fileString)
                     Case Else
                         If openTab = 1 Then
                             tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = fileString
+                            openPlayFile(fileString)
                         Else
                             tbcMain.SelectedIndex = 1
                         End If
@@ -370,7 +386,7 @@ Public Class ReplayTab
             If fileopen = 1 Then
                 If openTab = 1 Then
                     tbcMain.SelectedIndex = 3
-                    txtPlayOpenPath.Text = fileString
+                    openPlayFile(fileString)
                 Else
                     tbcMain.SelectedIndex = 1
                 End If
@@ -380,11 +396,11 @@ Public Class ReplayTab
                         Me.tbcMain.SelectedIndex = 1
                     Case 3
                         Me.tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = fileString
+                        openPlayFile(fileString)
                     Case Else
                         If openTab = 1 Then
                             tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = fileString
+                            openPlayFile(fileString)
                         Else
                             tbcMain.SelectedIndex = 1
                         End If
@@ -408,7 +424,7 @@ Public Class ReplayTab
             If fileopen = 1 Then
                 If openTab = 1 Then
                     tbcMain.SelectedIndex = 3
-                    txtPlayOpenPath.Text = fileString
+                    openPlayFile(fileString)
                 Else
                     tbcMain.SelectedIndex = 1
                 End If
@@ -418,11 +434,11 @@ Public Class ReplayTab
                         Me.tbcMain.SelectedIndex = 1
                     Case 3
                         Me.tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = fileString
+                        openPlayFile(fileString)
                     Case Else
                         If openTab = 1 Then
                             tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = fileString
+                            openPlayFile(fileString)
                         Else
                             tbcMain.SelectedIndex = 1
                         End If
@@ -446,7 +462,7 @@ Public Class ReplayTab
             If fileopen = 1 Then
                 If openTab = 1 Then
                     tbcMain.SelectedIndex = 3
-                    txtPlayOpenPath.Text = fileString
+                    openPlayFile(fileString)
                 Else
                     tbcMain.SelectedIndex = 1
                 End If
@@ -456,11 +472,11 @@ Public Class ReplayTab
                         Me.tbcMain.SelectedIndex = 1
                     Case 3
                         Me.tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = fileString
+                        openPlayFile(fileString)
                     Case Else
                         If openTab = 1 Then
                             tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = fileString
+                            openPlayFile(fileString)
                         Else
                             tbcMain.SelectedIndex = 1
                         End If
@@ -484,7 +500,7 @@ Public Class ReplayTab
             If fileopen = 1 Then
                 If openTab = 1 Then
                     tbcMain.SelectedIndex = 3
-                    txtPlayOpenPath.Text = fileString
+                    openPlayFile(fileString)
                 Else
                     tbcMain.SelectedIndex = 1
                 End If
@@ -494,11 +510,11 @@ Public Class ReplayTab
                         Me.tbcMain.SelectedIndex = 1
                     Case 3
                         Me.tbcMain.SelectedIndex = 3
-                        txtPlayOpenPath.Text = fileString
+                        openPlayFile(fileString)
                     Case Else
                         If openTab = 1 Then
                             tbcMain.SelectedIndex = 3
-                            txtPlayOpenPath.Text = fileString
+                            openPlayFile(fileString)
                         Else
                             tbcMain.SelectedIndex = 1
                         End If
@@ -544,7 +560,7 @@ Public Class ReplayTab
         Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace, HelpNavigator.Index)
     End Sub
     Private Sub mnuHelpSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpSearch.Click
-        Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace, HelpNavigator.Index)
+        Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace, HelpNavigator.Find, "")
     End Sub
     Private Sub mnuHelpGettingStarted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpGettingStarted.Click
         Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace, HelpNavigator.Topic, "Introduction_Getting started.html")
@@ -598,7 +614,7 @@ Public Class ReplayTab
             If cmbPlayPercentage.SelectedItem IsNot Nothing Then
                 selectedPct = cmbPlayPercentage.SelectedItem
             Else
-                cmbPlayPercentage.SelectedItem = selectedPct
+                cmbPlayPercentage.SelectedItem = CStr(selectedPct)
             End If
             cmbPlayPercentage.Enabled = True
             cmbPlayPauses.Enabled = False
@@ -622,22 +638,23 @@ Public Class ReplayTab
     End Sub
     ''' <summary>
     ''' Typing in either box selects its radio button, which switches the pause style and enables
-    ''' the matching box.
+    ''' the matching box. Clearing a box, as its radio button does when another is picked, does not.
     ''' </summary>
     Private Sub cmbPlayPercentage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlayPercentage.TextChanged
-        radPlayPercentage.Checked = True
+        If Not cmbPlayPercentage.Text = vbNullString Then radPlayPercentage.Checked = True
     End Sub
     Private Sub cmbPlayPauses_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlayPauses.TextChanged
-        radPlayPauses.Checked = True
+        If Not cmbPlayPauses.Text = vbNullString Then radPlayPauses.Checked = True
     End Sub
     ''' <summary>
-    ''' Only checks that the text converts to an integer, and the value is discarded. e.Cancel is
-    ''' never set, so focus always leaves the box, with bad text cleared first.
+    ''' Checks that the text converts to an integer and keeps it as the pause. e.Cancel is never
+    ''' set, so focus always leaves the box, with bad text cleared first.
     ''' </summary>
     Private Sub cmbPlayPauses_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbPlayPauses.Validating
         Try
             If Not cmbPlayPauses.Text = vbNullString Then
                 Dim newFixed As Integer = CInt(cmbPlayPauses.Text)
+                selectedPause = newFixed
             End If
         Catch ex As Exception
             MsgBox("Insert a number in the pauses dropdownbox", MsgBoxStyle.Exclamation)
@@ -645,13 +662,14 @@ Public Class ReplayTab
         End Try
     End Sub
     ''' <summary>
-    ''' Drops the last character before converting. A one-character entry leaves an empty string,
-    ''' which CInt rejects, so the message appears and the text is cleared.
+    ''' Drops a trailing "%" before converting, and keeps the value as the percentage. Text that is
+    ''' not a number shows the message and is cleared.
     ''' </summary>
     Private Sub cmbPlayPercentage_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbPlayPercentage.Validating
         Try
             If Not cmbPlayPercentage.Text = vbNullString Then
-                Dim newPct As Integer = CInt(Microsoft.VisualBasic.Left(cmbPlayPercentage.Text, Len(cmbPlayPercentage.Text) - 1))
+                Dim newPct As Integer = CInt(cmbPlayPercentage.Text.TrimEnd("%"c))
+                selectedPct = newPct
             End If
         Catch ex As Exception
             MsgBox("Insert a number in the percentage dropdownbox", MsgBoxStyle.Exclamation)
@@ -680,6 +698,7 @@ Public Class ReplayTab
         fillbrush = New SolidBrush(FromArgb(247, 247, 247))
         e.Graphics.FillRectangle(fillbrush, drawrect1)
         e.Graphics.FillRectangle(fillbrush, drawrect2)
+        fillbrush.Dispose()
     End Sub
     Private Sub btnPlayBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlayBrowse.Click
         Me.ofd.InitialDirectory = regkeysetts.GetValue("default path", Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\")
@@ -699,13 +718,7 @@ Public Class ReplayTab
             Dim baseName As String = idfPath.Substring(0, idfLen - 4)
             changeEventPath = baseName & ".xml"
             endNotationPath = baseName & "-endnotation.xml"
-            ' With the original analysis selected, its path is derived from the data file name.
-            ' Otherwise the path already shown in the original-analysis box is checked instead.
-            If Me.radPlayOrigRevAnalysis.Checked Then
-                origRevAnalysisPath = baseName & "-revisionanalysis.xml"
-            Else
-                origRevAnalysisPath = Me.txtPlayOrigRevAnalysisPath.Text
-            End If
+            origRevAnalysisPath = baseName & "-revisionanalysis.xml"
 
             '' check if the necesary files (as mentioned in the previous step) exist.
 
@@ -831,6 +844,7 @@ Public Class ReplayTab
         e.Graphics.DrawLine(myPen, myRect.Left, myRect.Top, myRect.Left, myRect.Bottom)
         e.Graphics.DrawLine(myPen, myRect.Left, myRect.Bottom, myRect.Right, myRect.Bottom)
         e.Graphics.DrawLine(myPen, myRect.Right, myRect.Top, myRect.Right, myRect.Bottom)
+        myPen.Dispose()
 
     End Sub
     Private Sub GroupLineColor2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles grpPlayPartProfile.Paint
@@ -851,6 +865,7 @@ Public Class ReplayTab
         e.Graphics.DrawLine(myPen, myRect.Left, myRect.Top, myRect.Left, myRect.Bottom)
         e.Graphics.DrawLine(myPen, myRect.Left, myRect.Bottom, myRect.Right, myRect.Bottom)
         e.Graphics.DrawLine(myPen, myRect.Right, myRect.Top, myRect.Right, myRect.Bottom)
+        myPen.Dispose()
 
     End Sub
     ''' <summary>
@@ -898,18 +913,18 @@ Public Class ReplayTab
         If cmbPlayPercentage.SelectedItem IsNot Nothing Then
             selectedPct = cmbPlayPercentage.SelectedItem
         Else
-            cmbPlayPercentage.SelectedItem = selectedPct
+            cmbPlayPercentage.SelectedItem = CStr(selectedPct)
         End If
     End Sub
     ''' <summary>
-    ''' selectedPause changes only through a list pick. With no pick, the last stored value is put
-    ''' back into the box.
+    ''' A list pick sets selectedPause, as a typed value does in cmbPlayPauses_Validating. With no
+    ''' pick, the last stored value is put back into the box.
     ''' </summary>
     Private Sub cmbPlayPauses_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlayPauses.SelectedIndexChanged
         If cmbPlayPauses.SelectedItem IsNot Nothing Then
             selectedPause = cmbPlayPauses.SelectedItem
         Else
-            cmbPlayPauses.SelectedItem = selectedPause
+            cmbPlayPauses.SelectedItem = CStr(selectedPause)
         End If
     End Sub
     ''' <summary>

@@ -110,8 +110,8 @@ Public NotInheritable Partial Class SplashScreen1
             lblStatus.Text = message
             'Set progress bar value
             prgsBar.Value = Progress
+            Me.Refresh()
         End If
-        Me.Refresh()
     End Sub
 #End Region
 

@@ -166,7 +166,7 @@ Public Class WordForm
 
     Private Sub reset()
 
-        WinWordControl1.rewindAll(steps - 1)
+        WinWordControl1.rewindAll(steps)
         steps = 0
 
     End Sub

@@ -5,6 +5,7 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using System.Reflection;
 using System.Runtime.InteropServices;
+using System.Security;
 using Microsoft.Office.Interop.Word;
 
 
@@ -344,18 +345,12 @@ namespace WinWordControl
                                  wd.ActiveWindow.Selection.MoveLeft(ref unit, ref moveSelection, ref missing);
 
                                  // The zero-step extend leaves the selection collapsed, so Delete
-                                 // removes length - 1 characters forward from the cursor.
+                                 // removes length - 1 characters forward from the cursor. A selected
+                                 // line break is deleted the same way.
                                  object rangeLenghtFinal = temporaryRangeLenght - 1;
 
-                                 if (temporaryStringSelection.Equals("newLine"))
-                                 {
-                                     wd.ActiveWindow.Selection.TypeText("\n");
-                                 }
-                                 else
-                                 {
-                                     wd.ActiveWindow.Selection.MoveRight(ref unit, ref moveToRemove, ref extend);
-                                     wd.ActiveWindow.Selection.Delete(ref moveRigth, ref rangeLenghtFinal);
-                                 }
+                                 wd.ActiveWindow.Selection.MoveRight(ref unit, ref moveToRemove, ref extend);
+                                 wd.ActiveWindow.Selection.Delete(ref moveRigth, ref rangeLenghtFinal);
                                  selected = false;
                                  currentposition = temporaryCursorPosition;
                              }
@@ -422,9 +417,8 @@ namespace WinWordControl
                              
                              // The branches are tried in order and the first match wins. This one
                              // is an insertion that ends at cursorPosition and starts at the
-                             // tracked position. Because currentposition must be above 0, the
-                             // first insertion at position 0 never takes this branch.
-                             if (currentposition == cursorPosition - rangeLenght && rangeLenght != 0 && currentposition > 0)
+                             // tracked position, the start of the document included.
+                             if (currentposition == cursorPosition - rangeLenght && rangeLenght != 0)
                              {
                                  if (text.Equals("newLine"))
                                  {
@@ -502,16 +496,16 @@ namespace WinWordControl
         /// <summary>
         /// Turns recorded WordML into input Word can take: a full WordML document string, a single
         /// literal character, or the marker "newLine". The order of the early returns matters.
-        /// Entities are unescaped first so that later checks see raw &lt; and &gt;, and text that
-        /// already contains "version=" is returned unchanged.
+        /// Entities are unescaped first so that later checks see raw &lt; and &gt;, except in text
+        /// that already contains "version=", which is returned unchanged.
         /// </summary>
         private string ParseString(string text, string content)
         {
-            if (text.Contains("&lt;"))
+            if (text.Contains("&lt;") && !text.Contains("version="))
             {
                 text = text.Replace("&lt;", "<"); ;
             }
-            if (text.Contains("&gt;"))
+            if (text.Contains("&gt;") && !text.Contains("version="))
             {
                 text = text.Replace("&gt;", ">");
             }
@@ -583,19 +577,19 @@ namespace WinWordControl
 
                     }
 
-                    // A leading or trailing space in content is copied back into the run text,
-                    // unless the paragraph is empty or spacing markup is present.
+                    // A leading or trailing space in content is copied back into the run text, escaped,
+                    // unless there is no run text or spacing markup is present.
                     if (content.EndsWith(" ") || content.StartsWith(" "))
                     {
-                        if (text.Length > 0 && !text.Equals("<w:body><w:p/></w:body>") && !text.Contains("w:space"))
+                        if (text.Contains("<w:t>") && !text.Equals("<w:body><w:p/></w:body>") && !text.Contains("w:space"))
                         {
                             text = text.Remove(text.IndexOf("<w:t>") + 5, text.IndexOf("</w:t>") - (text.IndexOf("<w:t>") + 5));
-                            text = text.Insert(text.IndexOf("<w:t>") + 5, content);
+                            text = text.Insert(text.IndexOf("<w:t>") + 5, SecurityElement.Escape(content));
                         }
                     }
                     if (text.Equals("") && !content.Equals(""))
                     {
-                        text = "<w:body><w:p><w:r><w:rPr><w:lang w:val='NL-BE'/></w:rPr><w:t>" + content + "</w:t></w:r></w:p></w:body>";
+                        text = "<w:body><w:p><w:r><w:rPr><w:lang w:val='NL-BE'/></w:rPr><w:t>" + SecurityElement.Escape(content) + "</w:t></w:r></w:p></w:body>";
                     }
                     // Empty paragraphs and empty input become a single-space run, so the insert
                     // still has content.
@@ -626,7 +620,7 @@ namespace WinWordControl
                         return text;
                     }
 
-                    // < and > are removed from the run text so the wrapped document stays
+                    // < and > in the run text are escaped again so the wrapped document stays
                     // well-formed.
                     if (text.Contains("<w:t>"))
                     {
@@ -634,14 +628,14 @@ namespace WinWordControl
                         {
                             text = text.Remove(text.IndexOf("<w:t>") + 5, text.Length - (text.IndexOf("<w:t>") + 5))
                                 + text.Substring(text.IndexOf("<w:t>") + 5, text.IndexOf("</w:t>") - 5 - (text.IndexOf("<w:t>")))
-                                .Replace("<", "") + text.Remove(0, text.IndexOf("</w:t>"));
+                                .Replace("<", "&lt;") + text.Remove(0, text.IndexOf("</w:t>"));
 
                         }
                         if (text.Substring(text.IndexOf("<w:t>") + 5, text.IndexOf("</w:t>") - 5 - (text.IndexOf("<w:t>"))).Contains(">"))
                         {
                             text = text.Remove(text.IndexOf("<w:t>") + 5, text.Length - (text.IndexOf("<w:t>") + 5))
                                 + text.Substring(text.IndexOf("<w:t>") + 5, text.IndexOf("</w:t>") - 5 - (text.IndexOf("<w:t>")))
-                                .Replace(">", "") + text.Remove(0, text.IndexOf("</w:t>"));
+                                .Replace(">", "&gt;") + text.Remove(0, text.IndexOf("</w:t>"));
 
                         }
                     }
@@ -670,9 +664,8 @@ namespace WinWordControl
                         if (tokens[i].Substring(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5)).Contains("<"))
                         {
                             string tokenString = (tokens[i].Substring(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5)));
-                            // Inside the run text, < and > are replaced with 'D' instead of being
-                            // removed.
-                            tokenString = tokenString.Replace('<', 'D');
+                            // Inside the run text, < and > are escaped again.
+                            tokenString = tokenString.Replace("<", "&lt;");
                             tokens[i] = tokens[i].Remove(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5));
                             tokens[i] = tokens[i].Insert(tokens[i].IndexOf("<w:t>") + 5, tokenString);
 
@@ -680,12 +673,13 @@ namespace WinWordControl
                         if (tokens[i].Substring(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5)).Contains(">"))
                         {
                             string tokenString = tokens[i].Substring(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5));
-                            tokenString = tokenString.Replace('>', 'D');
+                            tokenString = tokenString.Replace(">", "&gt;");
                             tokens[i] = tokens[i].Remove(tokens[i].IndexOf("<w:t>") + 5, tokens[i].Length - (tokens[i].IndexOf("<w:t>") + 5));
                             tokens[i] = tokens[i].Insert(tokens[i].IndexOf("<w:t>") + 5, tokenString);
                         }
                     }
-                    if (tokens[i].Contains("<w:rFonts"))
+                    // Only an <w:rFonts that an <w:sz-cs follows is removed; without one the run keeps it.
+                    if (tokens[i].Contains("<w:rFonts") && tokens[i].IndexOf("<w:sz-cs", tokens[i].IndexOf("<w:rFonts")) >= 0)
                     {
                         do
                         {
@@ -705,7 +699,7 @@ namespace WinWordControl
                             }
                             tokens[i] = tokens[i].Remove(tokens[i].IndexOf("<w:rFonts"), tokens[i].IndexOf("<w:sz-cs") + 21 - tokens[i].IndexOf("<w:rFonts"));
                         }
-                        while (tokens[i].Contains("<w:rFonts"));
+                        while (tokens[i].Contains("<w:rFonts") && tokens[i].IndexOf("<w:sz-cs", tokens[i].IndexOf("<w:rFonts")) >= 0);
 
                     }
 

@@ -293,10 +293,11 @@ namespace Microsoft.Office.Interop.Word
 
         /// <summary>
         /// Puts the text of the w:t runs of the WordML in place of the selection and leaves the
-        /// cursor before it.
+        /// cursor before it. XML that is not well-formed is refused, as Word refuses it.
         /// </summary>
         public void InsertXML(string XML, ref object Transform)
         {
+            new System.Xml.XmlDocument().LoadXml(XML);
             string text = "";
             foreach (Match run in Run.Matches(XML))
                 text += WebUtility.HtmlDecode(run.Groups[1].Value);

@@ -67,6 +67,48 @@ namespace WinWordControl.Tests
         }
 
         [Fact]
+        public void EditsKeepTheirMarkupWellFormed()
+        {
+            control.LoadDocument("session.doc");
+            control.WriteText(1, 1, "", "", 0, false);
+            // A full document whose run text holds an escaped bracket.
+            control.WriteText(4, 3, "<?xml version='1.0'?><w:wordDocument xmlns:w='http://schemas.microsoft.com/office/word/2003/wordml'><w:body><w:p><w:r><w:t>a&lt;b</w:t></w:r></w:p></w:body></w:wordDocument>", "a<b", 3, false);
+            // Content with an ampersand and no markup.
+            control.WriteText(6, 2, "", " &", 5, false);
+            // A font without a size after it.
+            control.WriteText(11, 5, "<w:body><w:p><w:r><w:rPr><w:rFonts w:ascii='Arial'/></w:rPr><w:t>Hello</w:t></w:r></w:p></w:body>", "Hello", 10, false);
+            // A space in content, and markup without run text.
+            control.WriteText(11, 0, "<w:body><w:p><w:r><w:tab/></w:r></w:p></w:body>", " ", 10, false);
+
+            Assert.Equal("a<b &Hello", Text);
+        }
+
+        [Fact]
+        public void AFirstInsertionAtTheStartIsWritten()
+        {
+            control.LoadDocument("session.doc");
+            control.WriteText(5, 5, Run("Hello"), "Hello", 5, false);
+            control.WriteText(6, 1, Run("!"), "!", 6, false);
+
+            Assert.Equal("Hello!", Text);
+        }
+
+        [Fact]
+        public void ASelectedLineBreakThatIsDeletedGoes()
+        {
+            control.LoadDocument("session.doc");
+            control.WriteText(1, 1, "", "", 0, false);
+            control.WriteText(3, 2, Run("ab"), "ab", 2, false);
+            control.WriteText(4, 1, "", "\r", 3, false);                       // a line break
+            control.WriteText(6, 2, Run("cd"), "cd", 5, false);
+            control.WriteText(3, 0, "", "", 5, false);                         // cursor after "ab"
+            control.WriteText(3, 1, "", "\r", 5, true);                        // select the line break
+            control.WriteText(3, 0, "", "", 4, false);                         // ... deleted
+
+            Assert.Equal("abcd", Text);
+        }
+
+        [Fact]
         public void OnlyTheControlClosesItsDocument()
         {
             control.LoadDocument("session.doc");
