@@ -42,6 +42,11 @@ Public Class PlaybackTests
         toolbar.tsbReset.PerformClick()
         Assert.Equal("", text())
         Assert.False(toolbar.tsbReset.Enabled)
+        ' Reset undoes every step shown, also after single steps.
+        replay.dataController.JumpToNextEvent()
+        replay.dataController.JumpToNextEvent()
+        toolbar.tsbReset.PerformClick()
+        Assert.Equal("", text())
         toolbar.tsbNextRev.PerformClick()
         Assert.Equal("Hello world", text())
         Assert.True(toolbar.tsbReset.Enabled)
@@ -81,6 +86,10 @@ Public Class PlaybackTests
         replay.Show()
         Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
         Dim controller As DataController = replay.dataController
+        ' Rewinding before the first event stays there.
+        controller.Rewind()
+        PumpWhile(Function() controller.Running)
+        Assert.Equal({0, -1}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
         toolbar.tsbFullText.PerformClick()
         ' The first rewind stops at the start of the last revision; the second goes on to the start.
         For Each click As Integer In {1, 2}
@@ -89,6 +98,39 @@ Public Class PlaybackTests
         Next
         Assert.Equal({0, 0}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
         Assert.Equal("", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
+        replay.Close()
+    End Sub
+
+    Private Class RevisionSteps
+        Implements IObserver
+        Public Count As Integer
+        Public Sub NotifyChange(ByVal typeOfEvent As EnumTypeEvent, ByVal change As Object, ByVal revisions As Object) Implements IObserver.NotifyChange
+            If typeOfEvent = EnumTypeEvent.NEXT_REVISION Then Count += 1
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub TheRevisionBoxJumpsOnceAndShowsTheSequenceNumber()
+        ' The last two revisions share sequence number 3.
+        Dim changeLog As String = EditedSample("full", "-revisionanalysis.xml", "<seqnumber>4</seqnumber>", "<seqnumber>3</seqnumber>")
+        Dim folder As String = Path.GetDirectoryName(changeLog)
+        Dim replay As New ReplayForm(changeLog, Path.Combine(folder, "session-endnotation.xml"), Path.Combine(folder, "session-revisionanalysis.xml"), EnumView.EventByEvent, EnumPauseStyle.FIXED, 100, 150, "none")
+        replay.Show()
+        Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        Dim controller As DataController = replay.dataController
+
+        toolbar.cmbCurrRevNr.SelectedItem = 2
+        Assert.Equal({3, 0}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+        Dim steps As New RevisionSteps
+        controller.AddObserver(steps)
+        toolbar.cmbCurrRevNr.SelectedItem = 3
+        ' To the last revision, then to its last event, once.
+        Assert.Equal(2, steps.Count)
+        Assert.Equal({4, 2}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+
+        toolbar.tsbReset.PerformClick()
+        toolbar.tsbFullText.PerformClick()
+        Assert.Equal(3, toolbar.cmbCurrRevNr.SelectedItem)
         replay.Close()
     End Sub
 

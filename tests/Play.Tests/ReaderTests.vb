@@ -72,6 +72,13 @@ Public Class ReaderTests
         End Function
     End Class
 
+    Private Class PlusReaderFormatting
+        Inherits PlusReader
+        Public Function Format(ByVal formatting As String, ByVal content As String) As String
+            Return ParseFormatting(formatting, content)
+        End Function
+    End Class
+
     Private Shared Function Run(ByVal format As String, ByVal character As String) As String
         Return Play.My.Resources.ResourceManager.GetString(format).Replace(Play.My.Resources.ContentPlaceHolder, character)
     End Function
@@ -84,6 +91,9 @@ Public Class ReaderTests
         Assert.Throws(Of InvalidDataException)(Function() plus.Format("Shadow: 1", "abcd"))
         Assert.Throws(Of InvalidDataException)(Function() plus.Format("Bold: 3-5", "abcd"))
         Assert.Throws(Of InvalidDataException)(Function() plus.Format("Bold: 1" & vbCrLf & "Bold: 2", "abcd"))
+        ' Characters that XML reserves are escaped, in both reader families.
+        Assert.Equal(Run("Bold", "&amp;") & Run("Normal", "&lt;"), plus.Format("Bold: 1", "&<"))
+        Assert.Equal(Run("Bold", "&amp;") & Run("Normal", "&lt;"), New PlusReaderFormatting().Format("Bold: 1", "&<"))
     End Sub
 
     <Fact>

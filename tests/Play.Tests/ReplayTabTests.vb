@@ -51,6 +51,9 @@ Public Class ReplayTabTests
         tab.cmbPlayPercentage.Text = "50%"
         Assert.Equal(0, AnswerMessages("OK", Sub() Validate(tab.cmbPlayPercentage)))
         Assert.True(tab.radPlayPercentage.Checked)
+        ' Another speed option can be picked after a percentage.
+        tab.radPlayNormal.Checked = True
+        Assert.True(tab.radPlayNormal.Checked)
 
         For Each view As CheckBox In {tab.chkPlayViewEventByEvent, tab.chkPlayViewRevByRev, tab.chkPlayViewGraph, tab.chkPlayViewParam}
             view.Checked = False
@@ -63,6 +66,60 @@ Public Class ReplayTabTests
         Dim replay As ReplayForm = Application.OpenForms.OfType(Of ReplayForm).Single()
         Assert.IsType(Of ChartForm)(replay.MdiChildren.Single())
         replay.Close()
+        tab.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ATypedSpeedReachesTheReplayAndItsToolbar()
+        Dim tab As ReplayTab = NewReplayTab()
+        AnswerMessages("No", Sub() tab.Show())
+        tab.txtPlayOpenPath.Text = SamplePath("full", ".idf")
+        tab.txtPlayChangeEventPath.Text = SamplePath("full")
+        tab.txtPlayEndNotationPath.Text = SamplePath("full", "-endnotation.xml")
+        tab.txtPlayOrigRevAnalysisPath.Text = SamplePath("full", "-revisionanalysis.xml")
+        tab.chkPlayViewEventByEvent.Checked = False
+        tab.chkPlayViewRevByRev.Checked = False
+        tab.chkPlayViewParam.Checked = False
+        Dim play As Func(Of ReplayForm) = Function()
+                                              tab.btnPlayPlay.PerformClick()
+                                              Return Application.OpenForms.OfType(Of ReplayForm).Single()
+                                          End Function
+
+        tab.radPlayPauses.Checked = True
+        tab.cmbPlayPauses.Text = "300"
+        Validate(tab.cmbPlayPauses)
+        Dim replay As ReplayForm = play()
+        Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        Assert.Equal(300, replay.dataController.FixedPauseSize)
+        Assert.Equal("300", toolbar.lstFixedPauseSizes.SelectedItem)
+        replay.Close()
+
+        tab.radPlayPercentage.Checked = True
+        tab.cmbPlayPercentage.Text = "150%"
+        Validate(tab.cmbPlayPercentage)
+        replay = play()
+        toolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        Assert.Equal(150, replay.dataController.PausePct)
+        Assert.Equal("150", toolbar.lstPercentages.SelectedItem)
+        replay.Close()
+        tab.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ARecentFileOpensWithItsCompanionFiles()
+        Registry.CurrentUser.CreateSubKey("Software\inputlog\recent").SetValue("1", SamplePath("full", ".idf"))
+        Dim settings As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\inputlog\settings")
+        settings.SetValue("openMRU", 1L)
+        settings.SetValue("openTab", 1L)
+        Dim tab As ReplayTab = NewReplayTab()
+        AnswerMessages("No", Sub() tab.Show())
+
+        tab.mnuFileRecent1.PerformClick()
+        Assert.Equal(SamplePath("full", "-endnotation.xml"), tab.txtPlayEndNotationPath.Text)
+        Assert.Equal(0, AnswerMessages("OK", Sub() tab.btnPlayPlay.PerformClick()))
+        Application.OpenForms.OfType(Of ReplayForm).Single().Close()
+        settings.SetValue("openMRU", 0L)
+        settings.SetValue("openTab", 0L)
         tab.Close()
     End Sub
 

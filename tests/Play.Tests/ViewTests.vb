@@ -58,6 +58,30 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub TheRevisionBarMarksTheRevisionsInTheRange()
+        Dim chart As New ChartForm(Controller("full"))
+        chart.Show()
+        chart.cmbRangeMin.SelectedItem = "0:00:03"
+        chart.cmbRangeMax.SelectedItem = "0:00:05"
+        Dim file As String = Path.GetTempFileName()
+        chart.SaveChart(file, chart.pnlChart.ClientSize.Height, chart.pnlChart.ClientSize.Width)
+        Using image As New Bitmap(file)
+            Dim black As Func(Of Integer, Integer, Boolean) = Function(x, y) image.GetPixel(x, y).ToArgb() = Color.Black.ToArgb()
+            ' The x axis is the top one of the two long black lines that frame the revision bar.
+            Dim lines As List(Of Integer) = Enumerable.Range(0, image.Height).Where(Function(y) Enumerable.Range(0, image.Width).Count(Function(x) black(x, y)) > image.Width \ 2).ToList()
+            Dim axis As Integer = lines(0)
+            Dim left As Integer = Enumerable.Range(0, image.Width).First(Function(x) black(x, axis))
+            Dim right As Integer = Enumerable.Range(0, image.Width).Last(Function(x) black(x, axis))
+            Dim marks As Integer() = Enumerable.Range(0, image.Width).Where(Function(x) image.GetPixel(x, axis + 10).ToArgb() = Color.Red.ToArgb()).ToArray()
+            ' The revisions at 3.5 s and 4.7 s, on a range from 3 s to 5 s.
+            Assert.Equal(2, marks.Length)
+            Assert.InRange(marks(0), left + (right - left) \ 4 - 2, left + (right - left) \ 4 + 2)
+            Assert.InRange(marks(1), left + (right - left) * 17 \ 20 - 2, left + (right - left) * 17 \ 20 + 2)
+        End Using
+        chart.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheNewColumnDialogRefusesEmptyAndTakenNames()
         Dim matrix As New MatrixForm(Controller("full"))
         Dim dialog As New NewColumnDialogBox(matrix, 1, "", "")
@@ -95,25 +119,44 @@ Public Class ViewTests
         matrix.Close()
     End Sub
 
-    <Fact>
-    Public Sub TheParameterMatrixGainsANewColumn()
-        Dim matrix As New MatrixForm(Controller("full"))
-        matrix.Show()
+    ''' <summary>Names the column in the next column dialog that opens, and presses OK.</summary>
+    Private Shared Sub AnswerColumnDialog(ByVal name As String)
         Dim answer As New Timer With {.Interval = 50}
         AddHandler answer.Tick, Sub()
                                     Dim dialog As NewColumnDialogBox = Application.OpenForms.OfType(Of NewColumnDialogBox).FirstOrDefault()
                                     If dialog IsNot Nothing Then
                                         answer.Stop()
-                                        dialog.txtColumnName.Text = "Fluency"
+                                        dialog.txtColumnName.Text = name
                                         dialog.btnOK.PerformClick()
                                     End If
                                 End Sub
         answer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub TheParameterMatrixGainsANewColumn()
+        Dim matrix As New MatrixForm(Controller("full"))
+        matrix.Show()
+        AnswerColumnDialog("Fluency")
         matrix.btnNewColumn.PerformClick()
 
         Assert.Equal("Fluency", matrix.DataGrid.Columns("CustomParameter0").HeaderText)
         Assert.False(matrix.checkColumnNameAvailable("Fluency"))
         matrix.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ARenamedColumnIsShownAndHiddenUnderItsNewName()
+        Dim matrix As New MatrixForm(Controller("full"))
+        Dim column As DataGridViewColumn = matrix.DataGrid.Columns("pausetime")
+        AnswerColumnDialog("Pause before")
+        GetType(DataGridView).GetMethod("OnColumnHeaderMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(matrix.DataGrid, {New DataGridViewCellMouseEventArgs(column.Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+
+        Assert.Equal("Pause before", column.HeaderText)
+        matrix.mnuView.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(item) item.Text = "Pause before").PerformClick()
+        Assert.Equal(False, column.Visible)
+        matrix.mnuView.HideDropDown()
+        matrix.Dispose()
     End Sub
 
 End Class
