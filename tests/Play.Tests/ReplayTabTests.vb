@@ -106,6 +106,19 @@ Public Class ReplayTabTests
     End Sub
 
     <Fact>
+    Public Sub BrowsingAnotherSessionTakesItsOwnAnalysis()
+        Dim tab As ReplayTab = NewReplayTab()
+        AnswerMessages("No", Sub() tab.Show())
+        ChooseFile(SamplePath("full", ".idf"), Sub() tab.btnPlayBrowse.PerformClick())
+        Assert.Equal(SamplePath("full", "-revisionanalysis.xml"), tab.txtPlayOrigRevAnalysisPath.Text)
+
+        tab.radPlayCustomRevAnalysis.Checked = True
+        ChooseFile(SamplePath("plus", ".idf"), Sub() tab.btnPlayBrowse.PerformClick())
+        Assert.Equal(SamplePath("plus", "-revisionanalysis.xml"), tab.txtPlayOrigRevAnalysisPath.Text)
+        tab.Close()
+    End Sub
+
+    <Fact>
     Public Sub ARecentFileOpensWithItsCompanionFiles()
         Registry.CurrentUser.CreateSubKey("Software\inputlog\recent").SetValue("1", SamplePath("full", ".idf"))
         Dim settings As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\inputlog\settings")

@@ -44,6 +44,21 @@ Module Samples
         Return answered.Count
     End Function
 
+    ''' <summary>Runs action and answers the file dialog that it opens with fileName.</summary>
+    Public Sub ChooseFile(ByVal fileName As String, ByVal action As Action)
+        Dim answerer As New Timer With {.Interval = 50}
+        AddHandler answerer.Tick, Sub()
+                                      Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(form) form.GetType().Name = "DialogForm")
+                                      If dialog IsNot Nothing Then
+                                          answerer.Stop()
+                                          dialog.Controls.OfType(Of ComboBox).Single(Function(box) box.GetType() Is GetType(ComboBox) AndAlso Not box.Text.Contains("(*.")).Text = fileName
+                                          dialog.Controls.OfType(Of Button).Single(Function(button) button.Text = "Open").PerformClick()
+                                      End If
+                                  End Sub
+        answerer.Start()
+        action()
+    End Sub
+
     Public Function Controller(ByVal folder As String) As Play.DataController
         Return New Play.DataController(SamplePath(folder), SamplePath(folder, "-endnotation.xml"), SamplePath(folder, "-revisionanalysis.xml"), New Play.DefaultStatusLogger, "none")
     End Function
