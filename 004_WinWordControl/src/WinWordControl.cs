@@ -497,15 +497,16 @@ namespace WinWordControl
         /// Turns recorded WordML into input Word can take: a full WordML document string, a single
         /// literal character, or the marker "newLine". The order of the early returns matters.
         /// Entities are unescaped first so that later checks see raw &lt; and &gt;, except in text
-        /// that already contains "version=", which is returned unchanged.
+        /// that already contains "version=", which is returned unchanged, and in text of several
+        /// runs, whose later runs those checks do not reach.
         /// </summary>
         private string ParseString(string text, string content)
         {
-            if (text.Contains("&lt;") && !text.Contains("version="))
+            if (text.Contains("&lt;") && !text.Contains("version=") && text.IndexOf("<w:t>") == text.LastIndexOf("<w:t>"))
             {
                 text = text.Replace("&lt;", "<"); ;
             }
-            if (text.Contains("&gt;") && !text.Contains("version="))
+            if (text.Contains("&gt;") && !text.Contains("version=") && text.IndexOf("<w:t>") == text.LastIndexOf("<w:t>"))
             {
                 text = text.Replace("&gt;", ">");
             }

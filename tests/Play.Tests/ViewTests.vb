@@ -54,6 +54,11 @@ Public Class ViewTests
         chart.cmbRangeMin.SelectedItem = "0:00:01"
         chart.cmbRangeMax.SelectedItem = "0:00:05"
         Assert.Superset(New HashSet(Of Integer)(statistics.Take(2).Select(Function(c) c.ToArgb())), Colours(chart))
+        ' The save button puts the chart in the user's documents folder.
+        Dim saved As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Graph.png")
+        System.IO.File.Delete(saved)
+        chart.Button1.PerformClick()
+        Assert.True(System.IO.File.Exists(saved))
         chart.Close()
     End Sub
 

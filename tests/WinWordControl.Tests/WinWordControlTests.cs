@@ -79,8 +79,10 @@ namespace WinWordControl.Tests
             control.WriteText(11, 5, "<w:body><w:p><w:r><w:rPr><w:rFonts w:ascii='Arial'/></w:rPr><w:t>Hello</w:t></w:r></w:p></w:body>", "Hello", 10, false);
             // A space in content, and markup without run text.
             control.WriteText(11, 0, "<w:body><w:p><w:r><w:tab/></w:r></w:p></w:body>", " ", 10, false);
+            // An escaped bracket in a later run, as the Plus reader writes a run a character.
+            control.WriteText(13, 2, "<w:r><w:t>a</w:t></w:r><w:r><w:t>&lt;</w:t></w:r>", "a<", 12, false);
 
-            Assert.Equal("a<b &Hello", Text);
+            Assert.Equal("a<b &Helloa<", Text);
         }
 
         [Fact]
