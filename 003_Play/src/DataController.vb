@@ -431,9 +431,9 @@ Public Class DataController
         If Me.mCurrentRevisionNumber < Me.revisionList.Count - 1 Then
             Me.NextRevision()
             Me.mCurrentRevisionEventNumber = 0
-            ' The cursor was at revision 0, event 0. Example: 10 events with 1 movement gives 10 -
-            ' 1 - 1 = 8. Otherwise, from event 3 the result is 10 - 3 - 1 = 6.
-            If Me.mCurrentRevisionNumber - 1 = 0 And previousRevisionEventNumber = 0 Then
+            ' The cursor was at revision 0, event 0 or before it. Example: 10 events with 1 movement
+            ' gives 10 - 1 - 1 = 8. Otherwise, from event 3 the result is 10 - 3 - 1 = 6.
+            If Me.mCurrentRevisionNumber - 1 = 0 And previousRevisionEventNumber <= 0 Then
                 NotifyObservers(EnumTypeEvent.NEXT_REVISION, (Me.revisionList(Me.mCurrentRevisionNumber - 1).getInputEvents.Count - 1 - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber - 1))), CurrentRevision)
             Else
                 NotifyObservers(EnumTypeEvent.NEXT_REVISION, (Me.revisionList(Me.mCurrentRevisionNumber - 1).getInputEvents.Count - previousRevisionEventNumber - Me.countMovementsInRevision.Item(Me.revisionList(Me.mCurrentRevisionNumber - 1))), CurrentRevision)
@@ -454,7 +454,8 @@ Public Class DataController
     Private Function NextInterval() As Long
         Select Case Me.controlPlay
             Case EnumVideoFunctions.REWIND
-                Return Me.StatisticValues(EnumStatistics.PauseSize)(CurrentRevisionEvent.StartTime)
+                ' Before the first event there is nothing to go back over, which gives 1.
+                If Me.mCurrentRevisionEventNumber >= 0 Then Return Me.StatisticValues(EnumStatistics.PauseSize)(CurrentRevisionEvent.StartTime)
             Case EnumVideoFunctions.FORWARD
                 If (Not ((Me.mCurrentRevisionEventNumber = Me.CurrentRevisionEventCount - 1) And (Me.mCurrentRevisionNumber = Me.RevisionCount - 1))) Then
                     Dim activePauseSize As IDictionary(Of Long, Long) = Me.StatisticValues(EnumStatistics.PauseSize)
@@ -469,10 +470,12 @@ Public Class DataController
                 End If
             Case EnumVideoFunctions.REW_REV
                 ' The time from the revision start to the current event.
-                Return (CurrentRevisionEvent.StartTime - CurrentRevision.StartTime)
+                If Me.mCurrentRevisionEventNumber >= 0 Then Return (CurrentRevisionEvent.StartTime - CurrentRevision.StartTime)
             Case EnumVideoFunctions.FWD_REV
                 If (Not (Me.mCurrentRevisionEventNumber = Me.CurrentRevisionEventCount - 1 And Me.mCurrentRevisionNumber = Me.RevisionCount - 1)) Then
-                    ' The time left until the revision ends.
+                    ' The time left until the revision ends, counted from its start before the
+                    ' first event.
+                    If Me.mCurrentRevisionEventNumber < 0 Then Return (CurrentRevision.EndTime - CurrentRevision.StartTime)
                     Return (CurrentRevision.EndTime - CurrentRevisionEvent.StartTime)
                 End If
         End Select

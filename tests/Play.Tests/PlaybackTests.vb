@@ -25,6 +25,9 @@ Public Class PlaybackTests
         Dim notation As NotationForm = replay.MdiChildren.OfType(Of NotationForm).Single()
         Dim text As Func(Of String) = Function() word.WinWordControl1.Document.Content.Text
         Assert.Equal("", text())
+        ' The next revision from the start shows the first revision, as it does after a reset.
+        toolbar.tsbNextRev.PerformClick()
+        Assert.Equal("Hello world", text())
 
         toolbar.tsbFullText.PerformClick()
         Assert.Equal("Hello!", text())
@@ -78,6 +81,15 @@ Public Class PlaybackTests
         PumpWhile(Function() toolbar.tsbPlay.Enabled)
         Assert.Equal("Hello!", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
         replay.Close()
+
+        ' By revision, from the start too.
+        replay = New ReplayForm(SamplePath("full"), SamplePath("full", "-endnotation.xml"), SamplePath("full", "-revisionanalysis.xml"), EnumView.EventByEvent, EnumPauseStyle.VARIABLE, 10, 150, "none")
+        replay.Show()
+        toolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
+        toolbar.tsbPlayByRev.PerformClick()
+        PumpWhile(Function() toolbar.tsbPlayByRev.Enabled)
+        Assert.Equal("Hello!", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
+        replay.Close()
     End Sub
 
     <Fact>
@@ -86,10 +98,17 @@ Public Class PlaybackTests
         replay.Show()
         Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
         Dim controller As DataController = replay.dataController
-        ' Rewinding before the first event stays there.
+        ' Rewinding before the first event stays there, at fixed and at variable pauses.
         controller.Rewind()
         PumpWhile(Function() controller.Running)
         Assert.Equal({0, -1}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+        controller.PauseStyle = EnumPauseStyle.VARIABLE
+        controller.Rewind()
+        PumpWhile(Function() controller.Running)
+        controller.RewindRevisions()
+        PumpWhile(Function() controller.Running)
+        Assert.Equal(0, controller.CurrentRevisionNumber)
+        controller.PauseStyle = EnumPauseStyle.FIXED
         toolbar.tsbFullText.PerformClick()
         ' The first rewind stops at the start of the last revision; the second goes on to the start.
         For Each click As Integer In {1, 2}
