@@ -466,7 +466,8 @@ Public Class DataController
                     ' Before the first event, that is the pause before event 0.
                     If Me.mCurrentRevisionEventNumber < 0 Then Return objects(0)
                     Dim indexCurrentRevision As Integer = pauseArray.IndexOf(CurrentRevisionEvent.StartTime)
-                    Return objects(indexCurrentRevision + 1)
+                    ' Events at one time share a key, so the last key can come before the last event.
+                    Return objects(Math.Min(indexCurrentRevision + 1, objects.Count - 1))
                 End If
             Case EnumVideoFunctions.REW_REV
                 ' The time from the revision start to the current event.

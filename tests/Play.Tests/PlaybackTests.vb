@@ -82,6 +82,13 @@ Public Class PlaybackTests
         Assert.Equal("Hello!", replay.MdiChildren.OfType(Of WordForm).Single().WinWordControl1.Document.Content.Text)
         replay.Close()
 
+        ' The last two events at one time.
+        Dim sameTime As String = EditedSample("full", ".xml", "<time>6000</time>", "<time>5500</time>")
+        Dim controller As New DataController(sameTime, Path.ChangeExtension(sameTime, Nothing) & "-endnotation.xml", Path.ChangeExtension(sameTime, Nothing) & "-revisionanalysis.xml", New DefaultStatusLogger, "none", EnumPauseStyle.VARIABLE, 10)
+        controller.Play()
+        PumpWhile(Function() controller.Running)
+        Assert.Equal({4, 2}, {controller.CurrentRevisionNumber, controller.CurrentRevisionEventNumber})
+
         ' By revision, from the start too.
         replay = New ReplayForm(SamplePath("full"), SamplePath("full", "-endnotation.xml"), SamplePath("full", "-revisionanalysis.xml"), EnumView.EventByEvent, EnumPauseStyle.VARIABLE, 10, 150, "none")
         replay.Show()
