@@ -8,6 +8,13 @@ Public Class ReplayTabTests
         Return New ReplayTab
     End Function
 
+    ''' <summary>A shown ReplayTab, with the first-start question, if it comes, answered No.</summary>
+    Private Shared Function ShownReplayTab() As ReplayTab
+        Dim tab As ReplayTab = NewReplayTab()
+        AnswerMessages("No", Sub() tab.Show())
+        Return tab
+    End Function
+
     Private Shared Sub Validate(ByVal box As Control)
         GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New System.ComponentModel.CancelEventArgs})
     End Sub
@@ -30,8 +37,7 @@ Public Class ReplayTabTests
 
     <Fact>
     Public Sub PlayChecksItsInputThenOpensTheReplay()
-        Dim tab As ReplayTab = NewReplayTab()
-        AnswerMessages("No", Sub() tab.Show())
+        Dim tab As ReplayTab = ShownReplayTab()
         Dim play As Action = Sub() tab.btnPlayPlay.PerformClick()
 
         Assert.Equal(1, AnswerMessages("OK", play))
@@ -71,33 +77,27 @@ Public Class ReplayTabTests
 
     <Fact>
     Public Sub ATypedSpeedReachesTheReplayAndItsToolbar()
-        Dim tab As ReplayTab = NewReplayTab()
-        AnswerMessages("No", Sub() tab.Show())
-        tab.txtPlayOpenPath.Text = SamplePath("full", ".idf")
-        tab.txtPlayChangeEventPath.Text = SamplePath("full")
-        tab.txtPlayEndNotationPath.Text = SamplePath("full", "-endnotation.xml")
-        tab.txtPlayOrigRevAnalysisPath.Text = SamplePath("full", "-revisionanalysis.xml")
+        Dim tab As ReplayTab = ShownReplayTab()
+        ChooseFile(SamplePath("full", ".idf"), Sub() tab.btnPlayBrowse.PerformClick())
         tab.chkPlayViewEventByEvent.Checked = False
         tab.chkPlayViewRevByRev.Checked = False
         tab.chkPlayViewParam.Checked = False
-        Dim play As Func(Of ReplayForm) = Function()
-                                              tab.btnPlayPlay.PerformClick()
-                                              Return Application.OpenForms.OfType(Of ReplayForm).Single()
-                                          End Function
+        ' Picks a speed option, types its value and plays.
+        Dim play As Func(Of RadioButton, ComboBox, String, ReplayForm) = Function(radio, box, value)
+                                                                             radio.Checked = True
+                                                                             box.Text = value
+                                                                             Validate(box)
+                                                                             tab.btnPlayPlay.PerformClick()
+                                                                             Return Application.OpenForms.OfType(Of ReplayForm).Single()
+                                                                         End Function
 
-        tab.radPlayPauses.Checked = True
-        tab.cmbPlayPauses.Text = "300"
-        Validate(tab.cmbPlayPauses)
-        Dim replay As ReplayForm = play()
+        Dim replay As ReplayForm = play(tab.radPlayPauses, tab.cmbPlayPauses, "300")
         Dim toolbar As PlayToolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
         Assert.Equal(300, replay.dataController.FixedPauseSize)
         Assert.Equal("300", toolbar.lstFixedPauseSizes.SelectedItem)
         replay.Close()
 
-        tab.radPlayPercentage.Checked = True
-        tab.cmbPlayPercentage.Text = "150%"
-        Validate(tab.cmbPlayPercentage)
-        replay = play()
+        replay = play(tab.radPlayPercentage, tab.cmbPlayPercentage, "150%")
         toolbar = replay.OwnedForms.OfType(Of PlayToolbar).Single()
         Assert.Equal(150, replay.dataController.PausePct)
         Assert.Equal("150", toolbar.lstPercentages.SelectedItem)
@@ -107,8 +107,7 @@ Public Class ReplayTabTests
 
     <Fact>
     Public Sub BrowsingAnotherSessionTakesItsOwnAnalysis()
-        Dim tab As ReplayTab = NewReplayTab()
-        AnswerMessages("No", Sub() tab.Show())
+        Dim tab As ReplayTab = ShownReplayTab()
         ChooseFile(SamplePath("full", ".idf"), Sub() tab.btnPlayBrowse.PerformClick())
         Assert.Equal(SamplePath("full", "-revisionanalysis.xml"), tab.txtPlayOrigRevAnalysisPath.Text)
 
@@ -124,8 +123,7 @@ Public Class ReplayTabTests
         Dim settings As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\inputlog\settings")
         settings.SetValue("openMRU", 1L)
         settings.SetValue("openTab", 1L)
-        Dim tab As ReplayTab = NewReplayTab()
-        AnswerMessages("No", Sub() tab.Show())
+        Dim tab As ReplayTab = ShownReplayTab()
 
         tab.mnuFileRecent1.PerformClick()
         Assert.Equal(SamplePath("full", "-endnotation.xml"), tab.txtPlayEndNotationPath.Text)
