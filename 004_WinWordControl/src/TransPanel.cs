@@ -9,8 +9,6 @@ namespace WinWordControl
     /// </summary>
     public class TransPanel : Panel
     {
-        Random r = new Random();
-
         protected override CreateParams CreateParams
         {
             get

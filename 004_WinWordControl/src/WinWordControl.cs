@@ -46,13 +46,10 @@ namespace WinWordControl
         /// </summary>
         long oldDocumentLength = -1;
         private int currentposition;
-        object moveRigth = WdUnits.wdCharacter;
         private string temporaryStringSelection = "";
-        private bool firstElement = true;
         private bool selected = false;
         private int temporaryCursorPosition = 0;
-        private int temporaryRangeLenght = 0;
-        private bool makeCorrection = false;
+        private int temporaryRangeLength = 0;
         object unit = WdUnits.wdCharacter;
         object extend = WdMovementType.wdExtend;
 
@@ -166,11 +163,11 @@ namespace WinWordControl
         /// <summary>
         /// Cancels every close that this control did not start itself.
         /// </summary>
-        private void OnClose(Document doc, ref bool chancel)
+        private void OnClose(Document doc, ref bool cancel)
         {
             // Never close!
             if (!deactivateevents)
-                chancel = true;
+                cancel = true;
         }
 
         private void OnOpenDoc(Document doc)
@@ -277,9 +274,9 @@ namespace WinWordControl
                 object tokenNumber = currentposition - temporaryCursorPosition;
                 wd.ActiveWindow.Selection.MoveLeft(ref unit, ref tokenNumber, ref missing);
 
-                object rangeLenghtFinal = temporaryRangeLenght;
+                object rangeLengthFinal = temporaryRangeLength;
                 object moveToRemove = 1;
-                for (int i = 0; i < (int)rangeLenghtFinal; i++)
+                for (int i = 0; i < (int)rangeLengthFinal; i++)
                 {
                     wd.ActiveWindow.Selection.MoveRight(ref unit, ref moveToRemove, ref extend);
                     wd.ActiveWindow.Selection.Font.Color = WdColor.wdColorYellow;
@@ -294,13 +291,13 @@ namespace WinWordControl
         /// and 0 otherwise. Any failure is rethrown as a plain Exception carrying the text and the
         /// position.
         /// </summary>
-        public int WriteText(int cursorPosition, int rangeLenght, string text, String content, long documentLength, bool selection)
+        public int WriteText(int cursorPosition, int rangeLength, string text, String content, long documentLength, bool selection)
         {
             try
             {
-                 object tokenNumber = rangeLenght;
+                 object tokenNumber = rangeLength;
 
-                 int isModifedDoc = 0;
+                 int isModifiedDoc = 0;
                  if (text.Equals(""))
                  {
                      // Empty text while still at position 0 changes nothing in Word. It only
@@ -308,9 +305,9 @@ namespace WinWordControl
                      if (currentposition == 0)
                      {
                          text = "Nothing";
-                         currentposition += rangeLenght;
+                         currentposition += rangeLength;
                          oldDocumentLength = documentLength;
-                         return isModifedDoc;
+                         return isModifiedDoc;
                      }
                  }
 
@@ -325,7 +322,7 @@ namespace WinWordControl
                      {
                          temporaryStringSelection = text;
                          temporaryCursorPosition = cursorPosition;
-                         temporaryRangeLenght = rangeLenght;
+                         temporaryRangeLength = rangeLength;
                          selected = true;
                      }
                      else
@@ -336,10 +333,10 @@ namespace WinWordControl
                              // selection is treated as deleted. The move back leaves out one
                              // character for each "\r" in the stored selection. With
                              // currentposition 20, start 10 and one "\r", the cursor moves left 9.
-                             if ((oldDocumentLength - temporaryRangeLenght == documentLength) || (oldDocumentLength > documentLength))
+                             if ((oldDocumentLength - temporaryRangeLength == documentLength) || (oldDocumentLength > documentLength))
                              {
-                                 int h = countToken(temporaryStringSelection);
-                                 object moveSelection = (currentposition - temporaryCursorPosition) - h;
+                                 int lineBreaks = countLineBreaks(temporaryStringSelection);
+                                 object moveSelection = (currentposition - temporaryCursorPosition) - lineBreaks;
                                  object moveToRemove = 0;
 
                                  wd.ActiveWindow.Selection.MoveLeft(ref unit, ref moveSelection, ref missing);
@@ -347,10 +344,10 @@ namespace WinWordControl
                                  // The zero-step extend leaves the selection collapsed, so Delete
                                  // removes length - 1 characters forward from the cursor. A selected
                                  // line break is deleted the same way.
-                                 object rangeLenghtFinal = temporaryRangeLenght - 1;
+                                 object rangeLengthFinal = temporaryRangeLength - 1;
 
                                  wd.ActiveWindow.Selection.MoveRight(ref unit, ref moveToRemove, ref extend);
-                                 wd.ActiveWindow.Selection.Delete(ref moveRigth, ref rangeLenghtFinal);
+                                 wd.ActiveWindow.Selection.Delete(ref unit, ref rangeLengthFinal);
                                  selected = false;
                                  currentposition = temporaryCursorPosition;
                              }
@@ -362,9 +359,9 @@ namespace WinWordControl
                                  object moveSelection = (currentposition - temporaryCursorPosition);
                                  wd.ActiveWindow.Selection.MoveLeft(ref unit, ref moveSelection, ref missing);
 
-                                 object rangeLenghtFinal = temporaryRangeLenght;
+                                 object rangeLengthFinal = temporaryRangeLength;
 
-                                 wd.ActiveWindow.Selection.MoveRight(ref unit, ref rangeLenghtFinal, ref extend);
+                                 wd.ActiveWindow.Selection.MoveRight(ref unit, ref rangeLengthFinal, ref extend);
 
                                  if (temporaryStringSelection.Equals("newLine"))
                                  {
@@ -381,7 +378,7 @@ namespace WinWordControl
                          }
                          // Single characters that ParseString returns are typed as plain text
                          // instead of being inserted as XML. The cursor then moves right by
-                         // rangeLenght.
+                         // rangeLength.
                          if (text.Equals("\""))
                          {
                              wd.ActiveWindow.Selection.TypeText(text);
@@ -406,19 +403,19 @@ namespace WinWordControl
                          {
                              
                              // Tables are inserted as XML. The subtraction cancels the +=
-                             // rangeLenght near the end, so currentposition ends unchanged. This
+                             // rangeLength near the end, so currentposition ends unchanged. This
                              // test is not exclusive, and the chain below still runs afterwards.
                              if (text.Contains("<w:tbl>"))
                              {
                                  wd.ActiveWindow.Selection.InsertXML(text, ref missing);
                                  wd.Selection.MoveRight(ref unit, ref tokenNumber, ref missing);
-                                 currentposition -= rangeLenght;
+                                 currentposition -= rangeLength;
                              }
                              
                              // The branches are tried in order and the first match wins. This one
                              // is an insertion that ends at cursorPosition and starts at the
                              // tracked position, the start of the document included.
-                             if (currentposition == cursorPosition - rangeLenght && rangeLenght != 0)
+                             if (currentposition == cursorPosition - rangeLength && rangeLength != 0)
                              {
                                  if (text.Equals("newLine"))
                                  {
@@ -432,46 +429,38 @@ namespace WinWordControl
 
                                  }
                              }
-                             else if (currentposition > cursorPosition && rangeLenght == 0 && oldDocumentLength > documentLength)
+                             else if (currentposition > cursorPosition && rangeLength == 0 && oldDocumentLength > documentLength)
                              {
                                  object moveCursor = currentposition - cursorPosition;
                                  wd.ActiveWindow.Selection.MoveLeft(ref unit, ref moveCursor, ref missing);
-                                 wd.ActiveWindow.Selection.Delete(ref moveRigth, ref moveCursor);
+                                 wd.ActiveWindow.Selection.Delete(ref unit, ref moveCursor);
                                  currentposition = cursorPosition;
                                  // When no selection is pending, this value is overwritten by
                                  // documentLength a few lines later.
                                  oldDocumentLength -= (int)moveCursor + 1;
                              }
-                             else if (currentposition > cursorPosition && rangeLenght == 0 && oldDocumentLength == documentLength)
+                             else if (currentposition > cursorPosition && rangeLength == 0 && oldDocumentLength == documentLength)
                              {
-                                 object moveCursor;
-                                 if (!makeCorrection)
-                                 {
-                                     moveCursor = currentposition - cursorPosition;
-                                 }
-                                 else
-                                 {
-                                     moveCursor = currentposition - cursorPosition;
-                                 }
+                                 object moveCursor = currentposition - cursorPosition;
                                  wd.ActiveWindow.Selection.MoveLeft(ref unit, ref moveCursor, ref missing);
                                  currentposition = cursorPosition;
-                                 isModifedDoc = 1;
+                                 isModifiedDoc = 1;
                              }
                              else if (currentposition == cursorPosition && oldDocumentLength > documentLength)
                              {
-                                 // Deletes exactly one character forward, whatever rangeLenght is.
-                                 // The -= rangeLenght is cancelled by the += rangeLenght near the
+                                 // Deletes exactly one character forward, whatever rangeLength is.
+                                 // The -= rangeLength is cancelled by the += rangeLength near the
                                  // end.
                                  object oneChar = 1;
-                                 wd.ActiveWindow.Selection.Delete(ref moveRigth, ref oneChar);
-                                 currentposition -= rangeLenght;
+                                 wd.ActiveWindow.Selection.Delete(ref unit, ref oneChar);
+                                 currentposition -= rangeLength;
                              }
-                             else if (currentposition < cursorPosition && rangeLenght == 0 && oldDocumentLength == documentLength)
+                             else if (currentposition < cursorPosition && rangeLength == 0 && oldDocumentLength == documentLength)
                              {
                                  object tokenNumberSelection = cursorPosition - currentposition;
                                  wd.ActiveWindow.Selection.MoveRight(ref unit, ref tokenNumberSelection, ref missing);
                                  currentposition = cursorPosition;
-                                 isModifedDoc = 1;
+                                 isModifiedDoc = 1;
                              }
                          }
                      }
@@ -479,11 +468,11 @@ namespace WinWordControl
                      // the next edit is compared against the values from before the selection.
                      if (!selected)
                      {
-                         currentposition += rangeLenght;
+                         currentposition += rangeLength;
                          oldDocumentLength = documentLength;
                      }
                  }
-                 return isModifedDoc;
+                 return isModifiedDoc;
             }
             catch (Exception)
             {
@@ -504,7 +493,7 @@ namespace WinWordControl
         {
             if (text.Contains("&lt;") && !text.Contains("version=") && text.IndexOf("<w:t>") == text.LastIndexOf("<w:t>"))
             {
-                text = text.Replace("&lt;", "<"); ;
+                text = text.Replace("&lt;", "<");
             }
             if (text.Contains("&gt;") && !text.Contains("version=") && text.IndexOf("<w:t>") == text.LastIndexOf("<w:t>"))
             {
@@ -717,7 +706,6 @@ namespace WinWordControl
                 {
                     tokenStringLine += "</w:r></w:p></w:body>";
                 }
-                makeCorrection = true;
                 return "<?xml version='1.0' standalone='yes'?><?mso-application progid='Word.Document'?><w:wordDocument xml:space='preserve' xmlns:w='http://schemas.microsoft.com/office/word/2003/wordml' xmlns:v='urn:schemas-microsoft-com:vml' xmlns:w10='urn:schemas-microsoft-com:office:word' xmlns:sl='http://schemas.microsoft.com/schemaLibrary/2003/core' xmlns:aml='http://schemas.microsoft.com/aml/2001/core' xmlns:wx='http://schemas.microsoft.com/office/word/2003/auxHint' xmlns:o='urn:schemas-microsoft-com:office:office'>" + tokenStringLine + "</w:wordDocument>";
             }
 
@@ -729,7 +717,7 @@ namespace WinWordControl
         /// <summary>
         /// Counts the "\r" characters in sentence and returns 0 when there are none.
         /// </summary>
-        private int countToken(string sentence)
+        private int countLineBreaks(string sentence)
         {
             int i = 0;
             if (sentence.Contains("\r"))
