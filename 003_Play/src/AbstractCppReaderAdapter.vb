@@ -21,8 +21,8 @@ Public MustInherit Class AbstractCppReaderAdapter
     Private Shared RealName As String = "RealName"
     Private Shared Description As String = "Description"
     Private Shared FragmentTag As String = "fragment"
-    Private Shared StartCreationBeforeDeletion As String = "StartCreationAroundDeletion"
-    Private Shared EndCreationAfterDeletion As String = "EndCreationAroundDeletion"
+    Private Shared StartCreationAroundDeletion As String = "StartCreationAroundDeletion"
+    Private Shared EndCreationAroundDeletion As String = "EndCreationAroundDeletion"
 
     Shared Sub New()
         eventIndexes = New List(Of String)
@@ -61,11 +61,11 @@ Public MustInherit Class AbstractCppReaderAdapter
 
         fragmentIndexes.Add(My.Resources.FragmentRevisionInserted)
         fragmentIndexes.Add(My.Resources.FragmentRevisionDeleted)
-        fragmentIndexes.Add(StartCreationBeforeDeletion)
+        fragmentIndexes.Add(StartCreationAroundDeletion)
         fragmentIndexes.Add(My.Resources.Content)
         fragmentIndexes.Add(My.Resources.BreakCreated)
         fragmentIndexes.Add(My.Resources.BreakDeleted)
-        fragmentIndexes.Add(EndCreationAfterDeletion)
+        fragmentIndexes.Add(EndCreationAroundDeletion)
     End Sub
 
     ''' <summary>Parse events and analyses</summary>
@@ -85,10 +85,10 @@ Public MustInherit Class AbstractCppReaderAdapter
         Dim changeEventsReader As New EventReader()
         Dim writingProcessReader As New RevisionReader()
         Dim fragmentReader As New FragmentReader()
-        Dim firstInputEvent As InputEvent = Nothing
+        Dim inputEvent As InputEvent = Nothing
         Dim rangeLength As Integer
         Dim pauseTimeMillis As Long
-        Dim cursorPositionPrevious As Long
+        Dim documentLengthPrevious As Long
         Dim timeInMillisPrevious As Long
         Dim compensation As Long
         Dim headerList As IList(Of IList(Of String))
@@ -159,7 +159,7 @@ Public MustInherit Class AbstractCppReaderAdapter
             statistics.Add(enumStats, New Dictionary(Of Long, Long))
         Next
 
-        cursorPositionPrevious = 0
+        documentLengthPrevious = 0
         timeInMillisPrevious = 0
         compensation = 0
 
@@ -256,7 +256,7 @@ Public MustInherit Class AbstractCppReaderAdapter
                                 formatting = String.Empty
                             End If
 
-                            firstInputEvent = New DocumentChange(nextEventTimeInMillis, docLength, rangeLength, posStart, content, formatting)
+                            inputEvent = New DocumentChange(nextEventTimeInMillis, docLength, rangeLength, posStart, content, formatting)
                         ElseIf eventProperties.Item(eventIndexes.IndexOf(Name)).Equals(My.Resources.Selection) Then
                             formatting = ParseString(eventProperties, eventIndexes, My.Resources.Format, eventList.Item(eventCounter).Item(0))
                             content = ParseString(eventProperties, eventIndexes, My.Resources.Content, eventList.Item(eventCounter).Item(0))
@@ -270,32 +270,31 @@ Public MustInherit Class AbstractCppReaderAdapter
                                 formatting = String.Empty
                             End If
 
-                            firstInputEvent = New Selection(nextEventTimeInMillis, docLength, rangeLength, posStart, content, formatting)
+                            inputEvent = New Selection(nextEventTimeInMillis, docLength, rangeLength, posStart, content, formatting)
                         End If
 
-                        currentRevision.AddInputEvent(firstInputEvent)
+                        currentRevision.AddInputEvent(inputEvent)
 
-                        ' cursorPositionPrevious holds the previous event's document length, not a
-                        ' cursor. Each shrink is added to compensation, so TotalCharCount only
+                        ' Each shrink of the document length is added to compensation, so TotalCharCount only
                         ' grows. Example: lengths 120 then 100 give compensation 20, so the total
                         ' stays 120.
-                        If firstInputEvent.DocumentLength < cursorPositionPrevious Then
-                            compensation += cursorPositionPrevious - firstInputEvent.DocumentLength
+                        If inputEvent.DocumentLength < documentLengthPrevious Then
+                            compensation += documentLengthPrevious - inputEvent.DocumentLength
                         End If
 
                         ' The first event is measured from time 0, so its pause equals its own
                         ' start time.
-                        pauseTimeMillis = firstInputEvent.StartTime - timeInMillisPrevious
+                        pauseTimeMillis = inputEvent.StartTime - timeInMillisPrevious
 
-                        statusLogger.Log(firstInputEvent.GetType.Name)
+                        statusLogger.Log(inputEvent.GetType.Name)
 
-                        AddToStatistics(statistics, EnumStatistics.CursorPositionAfterEvent, firstInputEvent.StartTime, firstInputEvent.CursorPosition, statusLogger)
-                        AddToStatistics(statistics, EnumStatistics.PauseSize, firstInputEvent.StartTime, pauseTimeMillis, statusLogger)
-                        AddToStatistics(statistics, EnumStatistics.PresentCharCount, firstInputEvent.StartTime, firstInputEvent.DocumentLength, statusLogger)
-                        AddToStatistics(statistics, EnumStatistics.TotalCharCount, firstInputEvent.StartTime, firstInputEvent.DocumentLength + compensation, statusLogger)
+                        AddToStatistics(statistics, EnumStatistics.CursorPositionAfterEvent, inputEvent.StartTime, inputEvent.CursorPosition, statusLogger)
+                        AddToStatistics(statistics, EnumStatistics.PauseSize, inputEvent.StartTime, pauseTimeMillis, statusLogger)
+                        AddToStatistics(statistics, EnumStatistics.PresentCharCount, inputEvent.StartTime, inputEvent.DocumentLength, statusLogger)
+                        AddToStatistics(statistics, EnumStatistics.TotalCharCount, inputEvent.StartTime, inputEvent.DocumentLength + compensation, statusLogger)
 
-                        cursorPositionPrevious = firstInputEvent.DocumentLength
-                        timeInMillisPrevious = firstInputEvent.StartTime
+                        documentLengthPrevious = inputEvent.DocumentLength
+                        timeInMillisPrevious = inputEvent.StartTime
 
                     End If
                 End With
@@ -360,8 +359,8 @@ Public MustInherit Class AbstractCppReaderAdapter
         fragmentContent = fragmentProperties(fragmentIndexes.IndexOf(My.Resources.Content))
 
         ' Both switches must be exactly "1" or "0". Anything else throws.
-        Dim fragmentBrokenOffDeletion As Boolean = ParseBoolean(fragmentProperties(fragmentIndexes.IndexOf(StartCreationBeforeDeletion)), StartCreationBeforeDeletion, FragmentTag)
-        fragmentBrokenOffInsertion = ParseBoolean(fragmentProperties(fragmentIndexes.IndexOf(EndCreationAfterDeletion)), EndCreationAfterDeletion, FragmentTag)
+        Dim fragmentBrokenOffDeletion As Boolean = ParseBoolean(fragmentProperties(fragmentIndexes.IndexOf(StartCreationAroundDeletion)), StartCreationAroundDeletion, FragmentTag)
+        fragmentBrokenOffInsertion = ParseBoolean(fragmentProperties(fragmentIndexes.IndexOf(EndCreationAroundDeletion)), EndCreationAroundDeletion, FragmentTag)
 
         newFragment = New Fragment(breakOffPointInsertion, deletePoint, fragmentBrokenOffDeletion, fragmentContent, breakOffPointIntoInsertion, breakIntoDeletionPoint, fragmentBrokenOffInsertion)
         ' The fragment is linked to its insertion, deletion and insertion-break revisions.

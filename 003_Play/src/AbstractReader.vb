@@ -20,8 +20,8 @@ Public MustInherit Class AbstractReader
         Dim xmlChangeEventList As XmlNodeList
         Dim xmlChangeEventTraversalIndex As Integer
         Dim xmlChangeEventNode As XmlNode
-        Dim description As String
-        Dim documentName As String
+        Dim formatting As String
+        Dim content As String
         Dim formattedContent As String
         Dim xmlFragmentList As XmlNodeList
         Dim currentEvent As InputEvent = Nothing
@@ -99,17 +99,17 @@ Public MustInherit Class AbstractReader
 
                         If .Name.Equals(My.Resources.DocumentChange) Then
                             Dim rangeLength As Integer
-                            ' The very first change event always gets an empty name, whatever
-                            ' content it carries.
+                            ' The very first change event always gets empty content, whatever
+                            ' the file holds.
                             If xmlChangeEventTraversalIndex = 0 Then
-                                documentName = ""
+                                content = ""
                             Else
                                 Dim contentNode As XmlNode = xmlChangeEventNode.SelectSingleNode(My.Resources.Content)
                                 If contentNode IsNot Nothing Then
 
-                                    documentName = contentNode.InnerText
+                                    content = contentNode.InnerText
                                 Else
-                                    documentName = ""
+                                    content = ""
                                 End If
                             End If
 
@@ -129,39 +129,39 @@ Public MustInherit Class AbstractReader
 
                             Dim formatNode As XmlNode = xmlChangeEventNode.SelectSingleNode(My.Resources.Format)
                             If formatNode IsNot Nothing Then
-                                description = formatNode.InnerText
+                                formatting = formatNode.InnerText
                             Else
-                                description = String.Empty
+                                formatting = String.Empty
                             End If
 
 
                             ' ParseFormatting is only called when a format element has text.
                             ' Otherwise the formatted content is empty.
-                            If Not description.Equals(String.Empty) Then
-                                formattedContent = ParseFormatting(description, documentName)
+                            If Not formatting.Equals(String.Empty) Then
+                                formattedContent = ParseFormatting(formatting, content)
                             Else
                                 formattedContent = String.Empty
                             End If
 
-                            currentEvent = New DocumentChange(currentXmlChangeEventTime, newDocumentLength, rangeLength, charPosition, documentName, formattedContent)
+                            currentEvent = New DocumentChange(currentXmlChangeEventTime, newDocumentLength, rangeLength, charPosition, content, formattedContent)
 
 
                         ElseIf xmlChangeEventNode.Name.Equals(My.Resources.Selection) Then
 
                             If Not xmlChangeEventNode.SelectSingleNode(My.Resources.Format) Is Nothing Then
-                                description = ParseString(xmlChangeEventNode, My.Resources.Format)
+                                formatting = ParseString(xmlChangeEventNode, My.Resources.Format)
                             Else
-                                description = String.Empty
+                                formatting = String.Empty
                             End If
-                            documentName = ParseString(xmlChangeEventNode, My.Resources.Content)
+                            content = ParseString(xmlChangeEventNode, My.Resources.Content)
                             Dim rangeLength As Integer = ParseInteger(xmlChangeEventNode, My.Resources.RangeLength)
 
-                            If Not description.Equals(String.Empty) Then
-                                formattedContent = ParseFormatting(description, documentName)
+                            If Not formatting.Equals(String.Empty) Then
+                                formattedContent = ParseFormatting(formatting, content)
                             Else
                                 formattedContent = String.Empty
                             End If
-                            currentEvent = New Selection(currentXmlChangeEventTime, newDocumentLength, rangeLength, charPosition, documentName, formattedContent)
+                            currentEvent = New Selection(currentXmlChangeEventTime, newDocumentLength, rangeLength, charPosition, content, formattedContent)
                         End If
 
                         currentRevision.AddInputEvent(currentEvent)

@@ -23,7 +23,7 @@ Public Class BorderlessSizeableForm
 
     'resize detection on borders
     Private ISMOVING As Boolean
-    Private ISREZISING As Boolean
+    Private ISRESIZING As Boolean
     Private ISRESIZINGLEFT As Boolean
     Private ISRESIZINGRIGHT As Boolean
     Private ISRESIZINGTOP As Boolean
@@ -43,14 +43,14 @@ Public Class BorderlessSizeableForm
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        AddHandler Me.Paint, AddressOf BorderlessBorderlessSizeableForm_Paint
+        AddHandler Me.Paint, AddressOf BorderlessSizeableForm_Paint
         AddHandler Me.MouseDown, AddressOf BorderlessSizeableForm_MouseDown
         AddHandler Me.MouseMove, AddressOf BorderlessSizeableForm_MouseMove
     End Sub
 
 #End Region
 
-#Region "BorderlessBorderlessSizeableForm"
+#Region "BorderlessSizeableForm"
 
     Private Sub BorderlessSizeableForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -88,7 +88,7 @@ Public Class BorderlessSizeableForm
         R9 = New Rectangle(b, b, w - 2 * b, h - 2 * b)
     End Sub
 
-    Private Sub BorderlessBorderlessSizeableForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub BorderlessSizeableForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         If SHOWVIRTUALBORDERS Then
             CalculateZones()
             Using borderBrush As New SolidBrush(ForeColor)
@@ -115,7 +115,7 @@ Public Class BorderlessSizeableForm
         ISRESIZINGBOTTOMLEFT = R7.Contains(e.Location)
         ISRESIZINGBOTTOMRIGHT = R8.Contains(e.Location)
         ISMOVING = R9.Contains(e.Location)
-        ISREZISING = R0.Contains(e.Location) And Not ISMOVING
+        ISRESIZING = R0.Contains(e.Location) And Not ISMOVING
     End Sub
 
     ''' <summary>
@@ -125,7 +125,7 @@ Public Class BorderlessSizeableForm
     Private Sub BorderlessSizeableForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If ISMOVING Then
             Location = New Point(Left + e.X - MOUSEPOS.X, Top + e.Y - MOUSEPOS.Y)
-        ElseIf ISREZISING Then
+        ElseIf ISRESIZING Then
             RESIZEDESTINATION = New Point(Left + e.X, Top + e.Y)
             Dim dx As Integer = RESIZEDESTINATION.X - RESIZESTART.X
             Dim dy As Integer = RESIZEDESTINATION.Y - RESIZESTART.Y
@@ -170,7 +170,7 @@ Public Class BorderlessSizeableForm
     Private Sub BorderlessSizeableForm_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ISMOVING = False
 
-        ISREZISING = False
+        ISRESIZING = False
         ISRESIZINGLEFT = False
         ISRESIZINGRIGHT = False
         ISRESIZINGTOP = False

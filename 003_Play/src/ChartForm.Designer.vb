@@ -38,7 +38,7 @@ Me.trkEvent = New System.Windows.Forms.TrackBar
 Me.lblCurrEventKeyData = New System.Windows.Forms.Label
 Me.lblCurrEventKey = New System.Windows.Forms.Label
 Me.lblToggleLegend = New System.Windows.Forms.Label
-Me.Button1 = New System.Windows.Forms.Button
+Me.btnSave = New System.Windows.Forms.Button
 Me.grpCheckGraph.SuspendLayout()
 CType(Me.trkEvent, System.ComponentModel.ISupportInitialize).BeginInit()
 Me.SuspendLayout()
@@ -48,7 +48,7 @@ Me.SuspendLayout()
 Me.grpCheckGraph.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
 Me.grpCheckGraph.BackColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer), CType(CType(247, Byte), Integer))
-Me.grpCheckGraph.Controls.Add(Me.Button1)
+Me.grpCheckGraph.Controls.Add(Me.btnSave)
 Me.grpCheckGraph.Controls.Add(Me.cmbRangeMax)
 Me.grpCheckGraph.Controls.Add(Me.cmbRangeMin)
 Me.grpCheckGraph.Controls.Add(Me.lblRangeTo)
@@ -290,15 +290,15 @@ Me.lblToggleLegend.TabIndex = 23
 Me.lblToggleLegend.Text = "L"
 Me.lblToggleLegend.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
 '
-'Button1
+'btnSave
 '
-Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-Me.Button1.Location = New System.Drawing.Point(58, 289)
-Me.Button1.Name = "Button1"
-Me.Button1.Size = New System.Drawing.Size(75, 37)
-Me.Button1.TabIndex = 22
-Me.Button1.Text = "save"
-Me.Button1.UseVisualStyleBackColor = True
+Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+Me.btnSave.Location = New System.Drawing.Point(58, 289)
+Me.btnSave.Name = "btnSave"
+Me.btnSave.Size = New System.Drawing.Size(75, 37)
+Me.btnSave.TabIndex = 22
+Me.btnSave.Text = "save"
+Me.btnSave.UseVisualStyleBackColor = True
 '
 'ChartForm
 '
@@ -342,5 +342,5 @@ End Sub
     Friend WithEvents lblRangeTo As System.Windows.Forms.Label
     Friend WithEvents lblCurrEventKey As System.Windows.Forms.Label
     Friend WithEvents lblToggleLegend As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnSave As System.Windows.Forms.Button
 End Class

@@ -827,7 +827,7 @@ Public Class ChartForm
     ''' Saves Graph.png in the user's documents folder. File.Create overwrites any existing file at
     ''' that path.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim blt As New Bitmap(pnlChart.Width, pnlChart.Height)
         Dim rect = pnlChart.ClientRectangle
         pnlChart.DrawToBitmap(blt, rect)

@@ -15,14 +15,12 @@ Public Class DataController
     Dim revisions As IDictionary(Of Long, Revision)
     Dim revisionList As IList(Of Revision)
 
-    Dim mAnalysisParameterHeaderTabler, mAnalysisParameterDescriptionTabler, indexTable As IDictionary(Of String, String)
+    Dim mAnalysisParameterHeaderTable, mAnalysisParameterDescriptionTable, mIndexTable As IDictionary(Of String, String)
     Dim mFragments As IList(Of Fragment)
     Dim readerFactory As ReaderFactory
     Dim controlPlay As EnumVideoFunctions
 
     Dim statistics As IDictionary(Of EnumStatistics, IDictionary(Of Long, Long))
-
-    Dim observers As ArrayList
 
     Dim mStatusLogger As IStatusLogger
 
@@ -43,21 +41,21 @@ Public Class DataController
     Private mPauseStyle As EnumPauseStyle
     Private mFixedPauseSize As Integer
 
-    Public ReadOnly Property mindexTable() As IDictionary(Of String, String)
+    Public ReadOnly Property IndexTable() As IDictionary(Of String, String)
         Get
-            Return indexTable
+            Return mIndexTable
         End Get
     End Property
 
-    Public ReadOnly Property mAnalysisParameterHeaderTable() As IDictionary(Of String, String)
+    Public ReadOnly Property AnalysisParameterHeaderTable() As IDictionary(Of String, String)
         Get
-            Return mAnalysisParameterHeaderTabler
+            Return mAnalysisParameterHeaderTable
         End Get
     End Property
 
-    Public ReadOnly Property mAnalysisParameterDescriptionTable() As IDictionary(Of String, String)
+    Public ReadOnly Property AnalysisParameterDescriptionTable() As IDictionary(Of String, String)
         Get
-            Return mAnalysisParameterDescriptionTabler
+            Return mAnalysisParameterDescriptionTable
         End Get
     End Property
 
@@ -220,21 +218,20 @@ Public Class DataController
         mPausePct = pausePct
         mFixedPauseSize = fixedPauseSize
         mRevisionAnalysisFileName = revisionAnalysisFileName
-        observers = New ArrayList()
         revisionList = New List(Of Revision)
         readerFactory = New ReaderFactory()
         revisions = New Dictionary(Of Long, Revision)
         Me.countMovementsInRevision = New Dictionary(Of Revision, Integer)
-        mAnalysisParameterHeaderTabler = New Dictionary(Of String, String)
-        mAnalysisParameterDescriptionTabler = New Dictionary(Of String, String)
-        indexTable = New Dictionary(Of String, String)
+        mAnalysisParameterHeaderTable = New Dictionary(Of String, String)
+        mAnalysisParameterDescriptionTable = New Dictionary(Of String, String)
+        mIndexTable = New Dictionary(Of String, String)
         mFragments = New List(Of Fragment)
         Me.statistics = New Dictionary(Of EnumStatistics, IDictionary(Of Long, Long))
 
         mStatusLogger.Log("Start parsing input documents...")
         Dim reader As IReader = readerFactory.CreateReader(changeEventsFileName, loggerVersion)
         ' The reader fills every collection passed to it, so they must all be created first.
-        reader.Read(changeEventsFileName, sNotationFileName, revisionAnalysisFileName, mAnalysisParameterHeaderTabler, mAnalysisParameterDescriptionTabler, indexTable, revisions, mFragments, statistics, statusLogger)
+        reader.Read(changeEventsFileName, sNotationFileName, revisionAnalysisFileName, mAnalysisParameterHeaderTable, mAnalysisParameterDescriptionTable, mIndexTable, revisions, mFragments, statistics, statusLogger)
 
         mStatusLogger.Log("End of parsing input documents")
 
@@ -334,7 +331,7 @@ Public Class DataController
                     Me.SetInterval()
                 End If
             Case EnumVideoFunctions.FWD_REV
-                Dim nrCurrentRevision As Object = Me.mCurrentRevisionNumber
+                Dim nrCurrentRevision As Integer = Me.mCurrentRevisionNumber
                 Me.JumpToNextRevision()
                 ' The timer is restarted only if the revision actually changed. This halts
                 ' revision playback at either end.
@@ -343,7 +340,7 @@ Public Class DataController
                     Me.mTimer.Start()
                 End If
             Case EnumVideoFunctions.REW_REV
-                Dim nrCurrentRevision As Object = Me.mCurrentRevisionNumber
+                Dim nrCurrentRevision As Integer = Me.mCurrentRevisionNumber
                 Me.JumpToPreviousRevision()
                 If Me.mCurrentRevisionNumber <> nrCurrentRevision Then
                     Me.SetInterval()
@@ -461,13 +458,13 @@ Public Class DataController
                     Dim activePauseSize As IDictionary(Of Long, Long) = Me.StatisticValues(EnumStatistics.PauseSize)
                     ' This takes the value that follows the current event's start time in the
                     ' PauseSize enumeration order, which is the pause before the next event.
-                    Dim pauseArray As New ArrayList(DirectCast(activePauseSize.Keys, System.Collections.ICollection))
-                    Dim objects As New ArrayList(DirectCast(activePauseSize.Values, System.Collections.ICollection))
+                    Dim pauseTimes As New ArrayList(DirectCast(activePauseSize.Keys, System.Collections.ICollection))
+                    Dim pauses As New ArrayList(DirectCast(activePauseSize.Values, System.Collections.ICollection))
                     ' Before the first event, that is the pause before event 0.
-                    If Me.mCurrentRevisionEventNumber < 0 Then Return objects(0)
-                    Dim indexCurrentRevision As Integer = pauseArray.IndexOf(CurrentRevisionEvent.StartTime)
+                    If Me.mCurrentRevisionEventNumber < 0 Then Return pauses(0)
+                    Dim indexCurrentEvent As Integer = pauseTimes.IndexOf(CurrentRevisionEvent.StartTime)
                     ' Events at one time share a key, so the last key can come before the last event.
-                    Return objects(Math.Min(indexCurrentRevision + 1, objects.Count - 1))
+                    Return pauses(Math.Min(indexCurrentEvent + 1, pauses.Count - 1))
                 End If
             Case EnumVideoFunctions.REW_REV
                 ' The time from the revision start to the current event.

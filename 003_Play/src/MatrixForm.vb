@@ -32,8 +32,8 @@ Public Class MatrixForm
     Private Shared SequenceNumber As String = "~SequenceNumber~"
 
     Private Sub LoadThis()
-        analysisParameterHeaderTable = dataController.mAnalysisParameterHeaderTable
-        analysisParameterDescriptionTable = dataController.mAnalysisParameterDescriptionTable
+        analysisParameterHeaderTable = dataController.AnalysisParameterHeaderTable
+        analysisParameterDescriptionTable = dataController.AnalysisParameterDescriptionTable
         analysisHeaderValueTable = New Dictionary(Of String, String)
         leadingRevisions = New Dictionary(Of Integer, Integer)
         MakeParentTable()
@@ -59,7 +59,7 @@ Public Class MatrixForm
         ' reads column positions
         ' sets column names
         Dim indexTable As IDictionary(Of String, String)
-        indexTable = dataController.mindexTable
+        indexTable = dataController.IndexTable
         Dim columnNumber As Integer = 0
         Dim sorted As SortedDictionary(Of Integer, String)
         sorted = New SortedDictionary(Of Integer, String)
@@ -97,7 +97,7 @@ Public Class MatrixForm
 
         Dim indexTable As IDictionary(Of String, String)
 
-        indexTable = dataController.mindexTable
+        indexTable = dataController.IndexTable
         sorted = New SortedDictionary(Of Integer, String)
 
         For Each key As String In indexTable.Keys

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports Play.Interfaces
-Imports Play.Interfaces.Listeners
 
 ''' <summary>
 ''' Handles the Plus and Minimal logger versions. Each call returns Word XML for the body: full XML

@@ -57,7 +57,7 @@ Public Class ViewTests
         ' The save button puts the chart in the user's documents folder.
         Dim saved As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Graph.png")
         System.IO.File.Delete(saved)
-        chart.Button1.PerformClick()
+        chart.btnSave.PerformClick()
         Assert.True(System.IO.File.Exists(saved))
         chart.Close()
     End Sub
@@ -119,7 +119,7 @@ Public Class ViewTests
         Dim saved As String = Path.Combine(folder, "session-revisionanalysis0.xml")
         Dim reloaded As New DataController(Path.Combine(folder, "session.xml"), Path.Combine(folder, "session-endnotation.xml"), saved, New DefaultStatusLogger, "none")
         Assert.Equal(5, reloaded.RevisionCount)
-        Assert.Equal("Pause", reloaded.mAnalysisParameterHeaderTable("pausetime"))
+        Assert.Equal("Pause", reloaded.AnalysisParameterHeaderTable("pausetime"))
         Assert.Equal({0, 1, 2, 3, 4}, reloaded.getRevisions.Values.Select(Function(revision) revision.SequenceNumber).ToArray())
         matrix.Close()
     End Sub
