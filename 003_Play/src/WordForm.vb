@@ -173,8 +173,6 @@ Public Class WordForm
 
     Private Function showEvent(ByVal inputEvent As InputEvent)
 
-        Dim tekst As String = inputEvent.FormattedText
-
         Return WinWordControl1.WriteText(inputEvent.CursorPosition, _
             inputEvent.RangeLength, inputEvent.FormattedText, _
             inputEvent.Content, inputEvent.DocumentLength, TypeOf (inputEvent) Is Selection)
