@@ -158,43 +158,6 @@ Public Class ChartForm
         lblCurrEventKeyData.Text = ToTime(minKey)
         trkEvent.Minimum = minKey
         trkEvent.Maximum = maxKey
-        keys = New List(Of Long)
-        values = New Dictionary(Of EnumStatistics, IList(Of Long))
-        checkStatistics = New Dictionary(Of String, Boolean)
-        graphStyles = New Dictionary(Of EnumStatistics, EnumChartStyle)
-        graphColors = New Dictionary(Of EnumStatistics, Color)
-        revisionKeys = New List(Of Long)(mDataController.RevisionKeys)
-
-        For Each type As EnumStatistics In System.Enum.GetValues(GetType(EnumStatistics))
-            keys = New List(Of Long)(mDataController(type).Keys)
-            values.Add(type, New List(Of Long)(mDataController(type).Values))
-            checkStatistics(type.ToString()) = True
-        Next
-
-        showKeys = True
-        graphStyles(EnumStatistics.CursorPositionAfterEvent) = EnumChartStyle.DashedLine
-        graphStyles(EnumStatistics.PresentCharCount) = EnumChartStyle.Area
-        graphStyles(EnumStatistics.TotalCharCount) = EnumChartStyle.Line
-        graphStyles(EnumStatistics.PauseSize) = EnumChartStyle.Circle
-
-        graphColors(EnumStatistics.PresentCharCount) = Color.Blue
-        graphColors(EnumStatistics.TotalCharCount) = Color.Red
-        graphColors(EnumStatistics.CursorPositionAfterEvent) = Color.LimeGreen
-        graphColors(EnumStatistics.PauseSize) = Color.Yellow
-        For Each type As EnumStatistics In System.Enum.GetValues(GetType(EnumStatistics))
-            For Each c As Control In Me.Controls.Find("chk" & CInt(type), True)
-                c.ForeColor = graphColors(type)
-            Next
-        Next
-        chartFont = New Font("Tahoma", 10, FontStyle.Regular, GraphicsUnit.Pixel)
-
-        minKey = CInt(MinValueOf(keys))
-        maxKey = CInt(MaxValueOf(keys))
-
-        currentEventKey = minKey
-        lblCurrEventKeyData.Text = ToTime(minKey)
-        trkEvent.Minimum = minKey
-        trkEvent.Maximum = maxKey
 
         ' For example, 1234 keys gives 12.34, rounded to 12, times 10 = 120. Math.Round rounds
         ' halves to even, so 250 keys gives 2.5, then 2, then 20.
