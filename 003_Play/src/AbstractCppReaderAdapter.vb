@@ -275,9 +275,9 @@ Public MustInherit Class AbstractCppReaderAdapter
 
                         currentRevision.AddInputEvent(inputEvent)
 
-                        ' Each shrink of the document length is added to compensation, so TotalCharCount only
-                        ' grows. Example: lengths 120 then 100 give compensation 20, so the total
-                        ' stays 120.
+                        ' Each shrink of the document length is added to compensation, so
+                        ' TotalCharCount only grows. Example: lengths 120 then 100 give
+                        ' compensation 20, so the total stays 120.
                         If inputEvent.DocumentLength < documentLengthPrevious Then
                             compensation += documentLengthPrevious - inputEvent.DocumentLength
                         End If
